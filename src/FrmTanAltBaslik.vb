@@ -386,7 +386,7 @@ Public Class FrmTanAltBaslik
             da.Fill(dt)
             txtListSecenek.Items.Clear()
             For i As Integer = 0 To dt.Rows.Count - 1
-                Dim txt As String = dt(i)("ICERIKADI")
+                Dim txt As String = dt.Rows(i)("ICERIKADI")
                 txtListSecenek.Items.Add(txt)
             Next
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
