@@ -44,6 +44,7 @@ SQLSERVER=$ROOT/stubs/SqlServer/bin/Release/net10.0/SqlServer.dll
 start_pg
 start_sqlserver
 if [ "$mode" = test ]; then
+  trap 'pkill -f "SqlServer.dll $SQLPORT" || true; asPostgres "pg_ctl -D \"$PGDATA\" -m fast stop >/dev/null" || true' EXIT
   dotnet build tests/TorvaRex.Tests.vbproj -v q -nologo
   xvfb-run -a -s "-screen 0 1600x1000x24" dotnet test tests/TorvaRex.Tests.vbproj --no-build -v q -- RunConfiguration.DisableParallelization=true
 else

@@ -150,9 +150,8 @@ Public Class FrmTanAltBaslik
             ' txtSiraNo.
             txtAnaBaslik.EditValue = Nothing
             txtAltBaslikAdi.Text = ""
-            ' 0 matches no KaliteKontrolTipi value, which starts at 1, so the editor shows its
-            ' empty NullText.
-            txtSecenekTur.EditValue = 0
+            ' Nothing shows the editor's empty NullText, and Save refuses it as a missing type.
+            txtSecenekTur.EditValue = Nothing
             txtSecenek.Text = ""
             chkAktif.Checked = True
             chkZorunlu.Checked = False

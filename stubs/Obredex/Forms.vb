@@ -134,6 +134,7 @@ Namespace ObredexForms
                     If cfg IsNot Nothing AndAlso cfg.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.SpecifiedPickupDirectory Then
                         smtp.DeliveryMethod = cfg.DeliveryMethod
                         smtp.PickupDirectoryLocation = cfg.SpecifiedPickupDirectory.PickupDirectoryLocation
+                        System.IO.Directory.CreateDirectory(smtp.PickupDirectoryLocation)
                     End If
                     con.Open()
                     For Each r As DataRow In dt.Rows
