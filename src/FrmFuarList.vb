@@ -165,7 +165,7 @@ Public Class FrmFuarList
                                    WHERE FUARFISID = F.ID
                                    ORDER BY ID DESC
                                ) KM
-                               ORDER BY F.TARIH DESC"
+                               ORDER BY F.TARIH DESC, F.ID, H.ID"
                                 }
 
             Dim head As New DataTable()
