@@ -466,8 +466,21 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Overridable Sub PaintBands(gr As Graphics, xs As List(Of Rectangle), off As Integer)
         End Sub
 
-        ''' <summary>Rebuilds the grid's columns, header and filter row from the view, then the rows.</summary>
+        ''' <summary>Rebuilds the grid's columns, header and filter row from the view, then the rows. Without rows, columns
+        ''' added one by one are shown together once the current work is done.</summary>
         Friend Overrides Sub Rebuild()
+            If InitLevel > 0 OrElse GridControl Is Nothing Then Return
+            If Table IsNot Nothing OrElse Not GridControl.IsHandleCreated Then
+                Build()
+            ElseIf Not pending Then
+                pending = True
+                GridControl.BeginInvoke(New MethodInvoker(AddressOf Build))
+            End If
+        End Sub
+
+        Private pending As Boolean
+        Private Sub Build()
+            pending = False
             If InitLevel > 0 OrElse GridControl Is Nothing Then Return
             Dim gc = GridControl, g = gc.Dgv, t = Table, ov = OptionsView
             If t IsNot lastTable Then ticked.Clear() : lastTable = t
