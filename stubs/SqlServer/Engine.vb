@@ -402,6 +402,12 @@ Public Class Engine
                 If InTx Then Run("ROLLBACK TO SAVEPOINT tds")
                 Dim m = Regex.Match(ex.MessageText, "parameter \$(\d+)")
                 If ex.SqlState = "42P18" AndAlso m.Success AndAlso asText.Add(CInt(m.Groups(1).Value)) Then Continue Do
+                ' SQL Server reads '' as 0 in a number column and as 1900-01-01 in a date column.
+                Dim bos = Regex.Match(If(ex.Where, ""), "parameter \$(\d+) = ''")
+                If (ex.SqlState = "22P02" OrElse ex.SqlState = "22007") AndAlso bos.Success Then
+                    ps(CInt(bos.Groups(1).Value) - 1) = If(ex.SqlState = "22007", "19000101", "0")
+                    Continue Do
+                End If
                 Throw
             End Try
         Loop
