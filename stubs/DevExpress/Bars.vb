@@ -1,5 +1,4 @@
 ' Stands in for DevExpress.XtraBars (BarManager toolbars) and DevExpress.XtraBars.Docking (dock panels), built on ToolStrip and Panel.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraBars
     Public Enum BarDockStyle

@@ -1,6 +1,5 @@
 ' Stands in for DevExpress.XtraEditors (XtraForm, editors, panels), DevExpress.XtraEditors.Controls and
 ' DevExpress.XtraEditors.Repository, built on System.Windows.Forms controls.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines

@@ -1,6 +1,5 @@
 ' Stands in for DevExpress.XtraGrid (GridControl, GridColumn, GridView, BandedGridView, AdvBandedGridView, GridBand),
 ' shown through a DataGridView with a painted header (bands, column captions) and an optional row of filter boxes.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraGrid
     ''' <summary>Hosts its MainView: the header, the filter row and a DataGridView of the shown rows.</summary>

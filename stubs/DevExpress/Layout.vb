@@ -1,6 +1,5 @@
 ' Stands in for DevExpress.XtraLayout (LayoutControl, LayoutControlGroup, LayoutControlItem): a scrolling vertical stack
 ' of captioned, foldable groups and of items that show their Text left of (or above) their control.
-Imports System.ComponentModel
 
 Namespace DevExpress.XtraLayout
     Public Enum SizeConstraintsType

@@ -1,6 +1,5 @@
 ' Stands in for DevExpress.Utils (appearances, formats, tooltips, image options, shared enums), DevExpress.Utils.Behaviors,
 ' DevExpress.XtraEditors.ButtonPanel / ButtonsPanelControl and DevExpress.XtraBars.Docking2010: small holder types.
-Imports System.ComponentModel
 
 Namespace DevExpress.Utils
     Public Enum HorzAlignment

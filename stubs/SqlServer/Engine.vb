@@ -1,5 +1,4 @@
 ' Stands in for SQL Server: turns the project's T-SQL batches into PostgreSQL statements and runs them through Npgsql.
-Imports System.Text.RegularExpressions
 
 ''' <summary>One T-SQL token: w word, n number, s string, v @variable, p symbol.</summary>
 Public Class Tok

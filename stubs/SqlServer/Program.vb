@@ -1,8 +1,5 @@
 ' Stands in for SQL Server: serves TDS on 127.0.0.1 (SqlServer.dll <port> "<Npgsql connection string>") or runs a
 ' T-SQL script split on GO lines (SqlServer.dll --script <file> "<Npgsql connection string>"), on PostgreSQL.
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text.RegularExpressions
 
 Module Program
     Function Main(args As String()) As Integer

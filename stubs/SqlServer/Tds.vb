@@ -1,6 +1,4 @@
 ' Stands in for SQL Server: one client connection speaking the part of TDS 7.4 that System.Data.SqlClient uses.
-Imports System.Data.SqlTypes
-Imports System.Net.Sockets
 
 Public Class Session
     Private Shared NextSpid As Integer = 50
