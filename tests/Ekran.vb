@@ -80,6 +80,21 @@ Public Module Ekran
         zaman.Start()
     End Sub
 
+    ''' <summary>Runs tikla, fills the FrmExport dialog it opens with a temporary file and exports; gives the file's lines.</summary>
+    Public Function DisaVer(tikla As Action) As String()
+        Dim dosya = IO.Path.GetTempFileName()
+        Try
+            Modalda(Of ObredexForms.FrmExport)(Sub(f)
+                                                   f.txtDosya.Text = dosya
+                                                   f.btnKaydet.PerformClick()
+                                               End Sub)
+            tikla()
+            Return IO.File.ReadAllLines(dosya)
+        Finally
+            IO.File.Delete(dosya)
+        End Try
+    End Function
+
     ''' <summary>Answers every message box that opens while it lives, in the given order and then OK, keeping their texts.</summary>
     Public Class Kutular
         Implements IDisposable

@@ -101,20 +101,11 @@ Public Class FuarListTests
     ' Job 15: the header button exports the list.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
-        Dim firma = Yeni("Firma"), dosya = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        Dim firma = Yeni("Firma")
         Fis(firma)
-        Try
-            Using list = Ac(New TorvaRex.FrmFuarList)
-                Modalda(Of ObredexForms.FrmExport)(Sub(f)
-                    f.txtDosya.Text = dosya
-                    f.btnKaydet.PerformClick()
-                End Sub)
-                Tikla(list, "Dışa Ver")
-            End Using
-            Assert.Contains(firma, IO.File.ReadAllText(dosya))
-        Finally
-            IO.File.Delete(dosya)
-        End Try
+        Using list = Ac(New TorvaRex.FrmFuarList)
+            Assert.Contains(DisaVer(Sub() Tikla(list, "Dışa Ver")), Function(s) s.Contains(firma))
+        End Using
     End Sub
 
     ' Job 16: a converted meeting is refused with a message; otherwise the dialog opens and the list reloads after OK.

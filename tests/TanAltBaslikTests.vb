@@ -157,16 +157,11 @@ Public Class TanAltBaslikTests
     ' Job 8: the list's header button exports it through FrmExport.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
-        Dim ana = Yeni("Ana"), alt = Yeni("Alt"), dosya = IO.Path.GetTempFileName()
+        Dim ana = Yeni("Ana"), alt = Yeni("Alt"), csv As String()
         AltEkle(AnaEkle(ana), alt)
         Using frm = Ac(New TorvaRex.FrmTanAltBaslik)
-            Modalda(Of ObredexForms.FrmExport)(Sub(f)
-                                                   f.txtDosya.Text = dosya
-                                                   f.btnKaydet.PerformClick()
-                                               End Sub)
-            Dugme(frm.GroupControl3, "Dışa Ver")
+            csv = DisaVer(Sub() Dugme(frm.GroupControl3, "Dışa Ver"))
         End Using
-        Dim csv = IO.File.ReadAllLines(dosya)
         Assert.Contains("Ana Başlık Adı", csv(0))
         Assert.Contains(csv, Function(s) s.Contains(ana & "," & alt))
     End Sub

@@ -67,16 +67,11 @@ Public Class TanAnaBaslikTests
     ' Job 5: the list's header button exports it through FrmExport.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
-        Dim ad = Yeni("Ana"), dosya = IO.Path.GetTempFileName()
+        Dim ad = Yeni("Ana"), csv As String()
         Calistir("INSERT INTO FUARDB..TFUARTANANABASLIK (BASLIKADI,SIRANO,AKTIF) VALUES (@p0,1,0)", ad)
         Using frm = Ac(New TorvaRex.FrmTanAnaBaslik)
-            Modalda(Of ObredexForms.FrmExport)(Sub(f)
-                                                   f.txtDosya.Text = dosya
-                                                   f.btnKaydet.PerformClick()
-                                               End Sub)
-            Dugme(frm.GroupControl2, "Dışa Ver")
+            csv = DisaVer(Sub() Dugme(frm.GroupControl2, "Dışa Ver"))
         End Using
-        Dim csv = IO.File.ReadAllLines(dosya)
         Assert.Contains("Başlık Adı", csv(0))
         Assert.Contains(csv, Function(s) s.StartsWith(ad & ","))
     End Sub

@@ -108,16 +108,11 @@ Public Class TanFuarTests
     ' Job 4: the list's header button exports it through FrmExport (captions, then the rows).
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
-        Dim ad = Yeni("Fuar"), dosya = IO.Path.GetTempFileName()
+        Dim ad = Yeni("Fuar"), csv As String()
         FuarEkle(ad)
         Using frm = Ac(New TorvaRex.FrmTanFuar)
-            Modalda(Of ObredexForms.FrmExport)(Sub(f)
-                                                   f.txtDosya.Text = dosya
-                                                   f.btnKaydet.PerformClick()
-                                               End Sub)
-            Dugme(frm.GroupControl3, "Dışa Ver")
+            csv = DisaVer(Sub() Dugme(frm.GroupControl3, "Dışa Ver"))
         End Using
-        Dim csv = IO.File.ReadAllLines(dosya)
         Assert.Contains(",Adı,", "," & csv(0) & ",")
         Assert.Contains(csv, Function(s) s.Contains("," & ad & ","))
     End Sub
