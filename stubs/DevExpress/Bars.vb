@@ -2,36 +2,24 @@
 
 Namespace DevExpress.XtraBars
     Public Enum BarDockStyle
-        None
-        Left
         Top
-        Right
-        Bottom
     End Enum
     Public Enum BarLinkUserDefines
-        None
         PaintStyle
     End Enum
     Public Enum BarItemPaintStyle
-        Standard
-        Caption
-        CaptionInMenu
         CaptionGlyph
     End Enum
 
     Public Class BarShortcut
+        Inherits KeyShortcut
         Public Sub New(key As Keys)
-            Me.Key = key
+            MyBase.New(key)
         End Sub
-        Friend ReadOnly Key As Keys
     End Class
 
     Public Class ItemClickEventArgs
         Inherits EventArgs
-        Public Sub New(item As BarItem)
-            Me.Item = item
-        End Sub
-        Public ReadOnly Property Item As BarItem
     End Class
 
     Public Class BarItem
@@ -55,7 +43,7 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
         Friend Sub PerformClick()
-            If _enabled Then RaiseEvent ItemClick(Me, New ItemClickEventArgs(Me))
+            If _enabled Then RaiseEvent ItemClick(Me, New ItemClickEventArgs)
         End Sub
     End Class
 
@@ -104,7 +92,7 @@ Namespace DevExpress.XtraBars
     Public Class BarManager
         Inherits Component
         Implements ISupportInitialize
-        Private _form As Control, built As Boolean
+        Private _form As Control
         Public Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -120,33 +108,18 @@ Namespace DevExpress.XtraBars
             End Get
             Set(value As Control)
                 _form = value
-                Dim xf = TryCast(value, XtraEditors.XtraForm)
-                If xf IsNot Nothing Then
-                    xf.BarManagers.Add(Me)
-                ElseIf TypeOf value Is Form Then
-                    Dim f = DirectCast(value, Form)
-                    f.KeyPreview = True
-                    AddHandler f.KeyDown, Sub(s As Object, e As KeyEventArgs)
-                                              If RunShortcut(e.KeyData) Then e.Handled = True : e.SuppressKeyPress = True
-                                          End Sub
-                End If
+                DirectCast(value, XtraEditors.XtraForm).BarManagers.Add(Me)
             End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            If built Then Return
-            built = True
-            Dim target As BarDockControl = Nothing
-            For Each d In DockControls
-                If d.Dock = DockStyle.Top Then target = d : Exit For
-            Next
-            If target Is Nothing Then Return
+            Dim target = DockControls.Find(Function(d) d.Dock = DockStyle.Top)
+            target.Height = 0
             For Each b In Bars
                 Dim ts As New ToolStrip With {.GripStyle = ToolStripGripStyle.Hidden, .Dock = DockStyle.Top, .CanOverflow = True}
                 For Each l In b.LinksPersistInfo
                     Dim it = l.Item
-                    If it Is Nothing Then Continue For
                     If l.BeginGroup AndAlso ts.Items.Count > 0 Then ts.Items.Add(New ToolStripSeparator)
                     Dim btn As New ToolStripButton(it.Caption, If(it.ImageOptions.Image, it.ImageOptions.LargeImage)) With {
                         .Enabled = it.Enabled, .DisplayStyle = ToolStripItemDisplayStyle.ImageAndText,
@@ -156,12 +129,8 @@ Namespace DevExpress.XtraBars
                     ts.Items.Add(btn)
                 Next
                 target.Controls.Add(ts)
+                target.Height += ts.Height
             Next
-            Dim h = 0
-            For Each c As Control In target.Controls
-                h += c.Height
-            Next
-            target.Height = h
         End Sub
         ''' <summary>Runs the enabled item whose shortcut is these keys.</summary>
         Friend Function RunShortcut(keys As Keys) As Boolean
@@ -178,12 +147,7 @@ End Namespace
 
 Namespace DevExpress.XtraBars.Docking
     Public Enum DockingStyle
-        Float
-        Top
-        Bottom
-        Left
-        Right
-        Fill
+        Bottom = DockStyle.Bottom
     End Enum
 
     Public Class DockManager
@@ -205,7 +169,6 @@ Namespace DevExpress.XtraBars.Docking
     ''' <summary>A captioned panel docked to a side of its form; its ControlContainer fills it.</summary>
     Public Class DockPanel
         Inherits Panel
-        Private _dock As DockingStyle
         Public Sub New()
             Padding = New Padding(2, 26, 2, 2)
             ResizeRedraw = True
@@ -216,20 +179,15 @@ Namespace DevExpress.XtraBars.Docking
         Public Property OriginalSize As Size
         Public Shadows Property Dock As DockingStyle
             Get
-                Return _dock
+                Return CType(MyBase.Dock, DockingStyle)
             End Get
             Set(value As DockingStyle)
-                _dock = value
-                MyBase.Dock = If(value = DockingStyle.Float, DockStyle.None, CType(value, DockStyle))
+                MyBase.Dock = CType(value, DockStyle)
             End Set
         End Property
         Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
             MyBase.OnControlAdded(e)
             If TypeOf e.Control Is ControlContainer Then e.Control.Dock = DockStyle.Fill
-        End Sub
-        Protected Overrides Sub OnTextChanged(e As EventArgs)
-            MyBase.OnTextChanged(e)
-            Invalidate()
         End Sub
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)

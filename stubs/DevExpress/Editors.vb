@@ -5,14 +5,12 @@ Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines
         Glyph
         Combo
-        Ellipsis
     End Enum
     Public Enum BorderStyles
         [Default]
         NoBorder
     End Enum
     Public Enum StyleIndeterminate
-        Grayed
         Unchecked
     End Enum
     Public Class EditorButtonImageOptions
@@ -28,18 +26,12 @@ Namespace DevExpress.XtraEditors.Controls
                        appearanceDisabled As AppearanceObject, toolTip As String, tag As Object, superTip As SuperToolTip,
                        toolTipAnchor As ToolTipAnchor)
             Me.Kind = kind
-            Me.Caption = caption
-            Me.ImageOptions = imageOptions
             Me.Shortcut = shortcut
         End Sub
-        Friend ReadOnly Kind As ButtonPredefines, Caption As String, ImageOptions As EditorButtonImageOptions, Shortcut As KeyShortcut
+        Friend ReadOnly Kind As ButtonPredefines, Shortcut As KeyShortcut
     End Class
     Public Class ButtonPressedEventArgs
         Inherits EventArgs
-        Public Sub New(button As EditorButton)
-            Me.Button = button
-        End Sub
-        Public ReadOnly Property Button As EditorButton
     End Class
     Public Class RadioGroupItem
         Public Sub New()
@@ -59,11 +51,15 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
         Friend Owner As BaseEdit
         Public Property Name As String
-        Public Property AutoHeight As Boolean = True
+        Public Property AutoHeight As Boolean
         Public ReadOnly Property Appearance As New AppearanceObject
         Friend Sub Changed()
             If Owner IsNot Nothing Then Owner.OnPropertiesChanged()
         End Sub
+        ''' <summary>A list whose changes push the settings to the editor.</summary>
+        Protected Function Watched(Of T)() As ChangeCollection(Of T)
+            Return New ChangeCollection(Of T) With {.OnChange = AddressOf Changed}
+        End Function
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -82,21 +78,15 @@ Namespace DevExpress.XtraEditors.Repository
     End Class
     Public Class RepositoryItemButtonEdit
         Inherits RepositoryItemTextEdit
-        Public Sub New()
-            Buttons.OnChange = AddressOf Changed
-        End Sub
-        Public ReadOnly Property Buttons As New ChangeCollection(Of EditorButton)
+        Public ReadOnly Property Buttons As ChangeCollection(Of EditorButton) = Watched(Of EditorButton)()
     End Class
     Public Class RepositoryItemDateEdit
         Inherits RepositoryItemButtonEdit
         Public ReadOnly Property CalendarTimeProperties As New RepositoryItemButtonEdit
     End Class
     Public Class RepositoryItemComboBox
-        Inherits RepositoryItemButtonEdit
-        Public Sub New()
-            Items.OnChange = AddressOf Changed
-        End Sub
-        Public ReadOnly Property Items As New ChangeCollection(Of Object)
+        Inherits RepositoryItem
+        Public ReadOnly Property Items As ChangeCollection(Of Object) = Watched(Of Object)()
     End Class
     Public Class RepositoryItemLookUpEdit
         Inherits RepositoryItemButtonEdit
@@ -135,10 +125,7 @@ Namespace DevExpress.XtraEditors.Repository
     End Class
     Public Class RepositoryItemRadioGroup
         Inherits RepositoryItem
-        Public Sub New()
-            Items.OnChange = AddressOf Changed
-        End Sub
-        Public ReadOnly Property Items As New ChangeCollection(Of RadioGroupItem)
+        Public ReadOnly Property Items As ChangeCollection(Of RadioGroupItem) = Watched(Of RadioGroupItem)()
     End Class
 End Namespace
 
@@ -207,7 +194,16 @@ Namespace DevExpress.XtraEditors
             c.Dock = DockStyle.Fill
             Controls.Add(c)
         End Sub
-        Public Overridable Property EditValue As Object
+        ''' <summary>The inner control's text.</summary>
+        Public Overrides Property Text As String
+            Get
+                Return If(Inner Is Nothing, MyBase.Text, Inner.Text)
+            End Get
+            Set(value As String)
+                If Inner Is Nothing Then MyBase.Text = value Else Inner.Text = value
+            End Set
+        End Property
+        Public Property EditValue As Object
             Get
                 Return Value
             End Get
@@ -254,18 +250,13 @@ Namespace DevExpress.XtraEditors
                 Return DirectCast(P, RepositoryItemTextEdit)
             End Get
         End Property
-        Public Overrides Property Text As String
-            Get
-                Return If(Box Is Nothing, MyBase.Text, Box.Text)
-            End Get
-            Set(value As String)
-                If Box Is Nothing Then MyBase.Text = value Else Box.Text = value
-            End Set
-        End Property
-        Protected Overridable Sub BoxTextChanged()
+        Protected Sub BoxTextChanged()
             OnTextChanged(EventArgs.Empty)
-            If Not Syncing Then SetValue(Box.Text, False)
+            If Not Syncing Then SetValue(Parse(Box.Text), False)
         End Sub
+        Protected Overridable Function Parse(text As String) As Object
+            Return text
+        End Function
         Protected Overrides Sub ShowValue()
             Box.Text = If(Value Is Nothing, "", Value.ToString())
         End Sub
@@ -294,7 +285,8 @@ Namespace DevExpress.XtraEditors
         End Property
     End Class
 
-    ''' <summary>A text box with its Properties.Buttons beside it; a button (or its shortcut key) raises ButtonClick.</summary>
+    ''' <summary>A text box with its Properties.Buttons beside it, shown as ▼ or … (the forms' button images are empty); a button
+    ''' (or its shortcut key) raises ButtonClick.</summary>
     Public Class ButtonEdit
         Inherits TextEdit
         Private ReadOnly shown As New List(Of Button)
@@ -319,24 +311,17 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
         Protected Overridable Function ButtonText(b As EditorButton) As String
-            Return If(Not String.IsNullOrEmpty(b.Caption), b.Caption, If(b.Kind = ButtonPredefines.Combo, "▼", "…"))
+            Return If(b.Kind = ButtonPredefines.Combo, "▼", "…")
         End Function
         Protected Overridable Sub OnButtonPressed(b As EditorButton)
-            RaiseEvent ButtonClick(Me, New ButtonPressedEventArgs(b))
+            RaiseEvent ButtonClick(Me, New ButtonPressedEventArgs)
         End Sub
         Friend Overrides Sub OnPropertiesChanged()
             MyBase.OnPropertiesChanged()
-            For Each c In shown
-                Controls.Remove(c)
-                c.Dispose()
-            Next
-            shown.Clear()
+            Util.DisposeAll(shown)
             For Each eb In Properties.Buttons
                 Dim b = eb
-                Dim img = If(b.ImageOptions Is Nothing, Nothing, b.ImageOptions.Image)
-                If Util.Blank(img) Then img = Nothing
-                Dim btn As New Button With {.Dock = DockStyle.Right, .Width = 24, .TabStop = False, .Image = img,
-                    .Text = If(img IsNot Nothing, "", ButtonText(b))}
+                Dim btn As New Button With {.Dock = DockStyle.Right, .Width = 24, .TabStop = False, .Text = ButtonText(b)}
                 AddHandler btn.Click, Sub() OnButtonPressed(b)
                 shown.Add(btn)
                 Controls.Add(btn)
@@ -355,23 +340,10 @@ Namespace DevExpress.XtraEditors
                 Return DirectCast(P, RepositoryItemDateEdit)
             End Get
         End Property
-        Public Overrides Property EditValue As Object
-            Get
-                Return Value
-            End Get
-            Set(v As Object)
-                Dim d As Date
-                If TypeOf v Is String Then v = If(Date.TryParse(CStr(v), d), CObj(d), Nothing)
-                If v Is DBNull.Value Then v = Nothing
-                SetValue(v, True)
-            End Set
-        End Property
-        Protected Overrides Sub BoxTextChanged()
-            OnTextChanged(EventArgs.Empty)
-            If Syncing Then Return
+        Protected Overrides Function Parse(text As String) As Object
             Dim d As Date
-            SetValue(If(Date.TryParse(Box.Text, d), CObj(d), Nothing), False)
-        End Sub
+            Return If(Date.TryParse(text, d), CObj(d), Nothing)
+        End Function
         Protected Overrides Sub ShowValue()
             Box.Text = If(TypeOf Value Is Date, CDate(Value).ToString("d"), "")
         End Sub
@@ -400,7 +372,7 @@ Namespace DevExpress.XtraEditors
             Host(Cb)
             AddHandler Cb.KeyPress, Sub(s As Object, e As KeyPressEventArgs) e.Handled = True
             AddHandler Cb.SelectedIndexChanged, Sub()
-                                                    If Not Syncing AndAlso Cb.SelectedIndex >= 0 Then SetValue(Cell(rows(Cb.SelectedIndex), Properties.ValueMember), False)
+                                                    If Not Syncing AndAlso Cb.SelectedIndex >= 0 Then SetValue(Util.Field(rows(Cb.SelectedIndex), Properties.ValueMember), False)
                                                 End Sub
         End Sub
         Protected Overrides Function CreateProperties() As RepositoryItem
@@ -411,30 +383,16 @@ Namespace DevExpress.XtraEditors
                 Return DirectCast(P, RepositoryItemLookUpEdit)
             End Get
         End Property
-        Public Overrides Property Text As String
-            Get
-                Return If(Cb Is Nothing, MyBase.Text, Cb.Text)
-            End Get
-            Set(value As String)
-            End Set
-        End Property
-        Private Shared Function Cell(r As DataRow, field As String) As Object
-            If String.IsNullOrEmpty(field) OrElse Not r.Table.Columns.Contains(field) Then Return Nothing
-            Return r(field)
-        End Function
         Friend Overrides Sub OnPropertiesChanged()
-            If Cb Is Nothing Then Return
             Syncing = True
             Try
                 rows.Clear()
                 Cb.Items.Clear()
-                Dim ds = Properties.DataSource
-                Dim dt = If(TypeOf ds Is DataView, DirectCast(ds, DataView).Table, TryCast(ds, DataTable))
+                Dim dt = TryCast(Properties.DataSource, DataTable)
                 If dt IsNot Nothing Then
                     For Each r As DataRow In dt.Rows
                         rows.Add(r)
-                        Dim d = Cell(r, If(Properties.DisplayMember <> "", Properties.DisplayMember, Properties.ValueMember))
-                        Cb.Items.Add(If(d Is Nothing, "", d.ToString()))
+                        Cb.Items.Add(If(Util.Field(r, Properties.DisplayMember)?.ToString(), ""))
                     Next
                 End If
                 ShowValue()
@@ -446,7 +404,7 @@ Namespace DevExpress.XtraEditors
             Dim i = -1
             If Value IsNot Nothing Then
                 For k = 0 To rows.Count - 1
-                    If Util.Same(Cell(rows(k), Properties.ValueMember), Value) Then i = k : Exit For
+                    If Util.Same(Util.Field(rows(k), Properties.ValueMember), Value) Then i = k : Exit For
                 Next
             End If
             Cb.SelectedIndex = i
@@ -471,9 +429,9 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
         Friend Overrides Sub OnPropertiesChanged()
-            Cb?.Items.Clear()
+            Cb.Items.Clear()
             For Each i In Properties.Items
-                Cb?.Items.Add(i)
+                Cb.Items.Add(i)
             Next
         End Sub
         Protected Overrides Sub ShowValue()
@@ -509,21 +467,11 @@ Namespace DevExpress.XtraEditors
                 EditValue = value
             End Set
         End Property
-        Public Overrides Property Text As String
-            Get
-                Return If(Box Is Nothing, MyBase.Text, Box.Text)
-            End Get
-            Set(value As String)
-                If Box Is Nothing Then MyBase.Text = value : Return
-                Box.Text = value
-                Properties.Caption = value
-            End Set
-        End Property
         Protected Overrides Sub ShowValue()
-            Box.Checked = Util.ToBool(Value)
+            Box.Checked = TypeOf Value Is Boolean AndAlso CBool(Value)
         End Sub
         Friend Overrides Sub OnPropertiesChanged()
-            If Box IsNot Nothing AndAlso Properties.Caption IsNot Nothing Then Box.Text = Properties.Caption
+            If Properties.Caption IsNot Nothing Then Box.Text = Properties.Caption
         End Sub
     End Class
 
@@ -561,11 +509,7 @@ Namespace DevExpress.XtraEditors
             Next
         End Sub
         Friend Overrides Sub OnPropertiesChanged()
-            For Each b In buttons
-                Controls.Remove(b)
-                b.Dispose()
-            Next
-            buttons.Clear()
+            Util.DisposeAll(buttons)
             For i = 0 To Properties.Items.Count - 1
                 Dim k = i
                 Dim rb As New RadioButton With {.AutoCheck = False, .Text = Properties.Items(i).Description}
@@ -576,24 +520,23 @@ Namespace DevExpress.XtraEditors
             ShowValue()
             PerformLayout()
         End Sub
-        Private Function ItemWidth() As Integer
+        ''' <summary>How many buttons fit side by side in this width.</summary>
+        Private Function ColumnsFor(width As Integer) As Integer
             Dim w = 40
             For Each it In Properties.Items
                 w = Math.Max(w, TextRenderer.MeasureText(If(it.Description, ""), Font).Width + 28)
             Next
-            Return w
+            Return Math.Max(1, Math.Min(Math.Max(1, buttons.Count), width \ w))
         End Function
         ''' <summary>Height needed at this width, a row of 24 px per line of buttons.</summary>
         Friend Function PreferredHeightFor(width As Integer) As Integer
-            Dim n = Math.Max(1, buttons.Count)
-            Dim cols = Math.Max(1, Math.Min(n, width \ ItemWidth()))
-            Return 24 * CInt(Math.Ceiling(n / cols)) + 4
+            Return 24 * CInt(Math.Ceiling(Math.Max(1, buttons.Count) / ColumnsFor(width))) + 4
         End Function
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim n = buttons.Count
             If n = 0 Then Return
-            Dim cols = Math.Max(1, Math.Min(n, Width \ ItemWidth()))
+            Dim cols = ColumnsFor(Width)
             If 24 * CInt(Math.Ceiling(n / cols)) > Height Then cols = n
             Dim rowsN = CInt(Math.Ceiling(n / cols))
             Dim rh = If(rowsN = 1, Height, 24)
@@ -649,10 +592,11 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>A panel with its Text as a caption bar; CustomHeaderButtons appear in the caption and raise CustomButtonClick.</summary>
+    ''' <summary>A panel with its Text as a caption bar; CustomHeaderButtons appear in the caption, by their caption only (the
+    ''' forms' button images are empty), and raise CustomButtonClick.</summary>
     Public Class GroupControl
         Inherits PanelControl
-        Private _showCaption As Boolean = True, textEnd As Integer
+        Private _showCaption As Boolean = True
         Private ReadOnly headerButtons As New List(Of Button)
         Public Event CustomButtonClick(sender As Object, e As XtraBars.Docking2010.BaseButtonEventArgs)
         Public Sub New()
@@ -660,11 +604,9 @@ Namespace DevExpress.XtraEditors
             ResizeRedraw = True
             Padding = New Padding(2, 28, 2, 2)
             CustomHeaderButtons.OnAdd = Sub(b As ButtonPanel.IBaseButton)
-                                            Dim gb = TryCast(b, ButtonsPanelControl.GroupBoxButton)
-                                            Dim btn As New Button With {.Text = If(gb Is Nothing, "", gb.Caption), .AutoSize = True, .TabStop = False,
-                                                .Image = If(gb Is Nothing OrElse gb.ImageOptions Is Nothing, Nothing, gb.ImageOptions.Image),
-                                                .TextImageRelation = TextImageRelation.ImageBeforeText, .FlatStyle = FlatStyle.Flat}
-                                            AddHandler btn.Click, Sub() RaiseEvent CustomButtonClick(Me, New XtraBars.Docking2010.BaseButtonEventArgs(b))
+                                            Dim btn As New Button With {.Text = DirectCast(b, ButtonsPanelControl.GroupBoxButton).Caption, .AutoSize = True,
+                                                .TabStop = False, .FlatStyle = FlatStyle.Flat}
+                                            AddHandler btn.Click, Sub() RaiseEvent CustomButtonClick(Me, New XtraBars.Docking2010.BaseButtonEventArgs)
                                             headerButtons.Add(btn)
                                             Controls.Add(btn)
                                             PerformLayout()
@@ -681,19 +623,16 @@ Namespace DevExpress.XtraEditors
             Set(value As Boolean)
                 _showCaption = value
                 Padding = New Padding(2, If(value, 28, 2), 2, 2)
-                Invalidate()
             End Set
         End Property
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
             PerformLayout()
-            Invalidate()
         End Sub
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             MyBase.OnLayout(e)
             Dim x = 6 + If(CaptionImageOptions.Image Is Nothing, 0, 20) + TextRenderer.MeasureText(If(Text, ""), Util.Use(AppearanceCaption, Font)).Width + 10
             For Each b In headerButtons
-                b.Visible = _showCaption
                 b.Location = New Point(x, 2)
                 b.Height = 24
                 x += b.Width + 4
@@ -703,7 +642,7 @@ Namespace DevExpress.XtraEditors
             MyBase.OnPaint(e)
             If _showCaption Then
                 Util.PaintCaption(e.Graphics, New Rectangle(0, 0, Width, 28), Text, Util.Use(AppearanceCaption, Font),
-                                        If(AppearanceCaption.Options.UseForeColor, AppearanceCaption.ForeColor, ForeColor), CaptionImageOptions.Image)
+                                  Util.Fore(AppearanceCaption, ForeColor), CaptionImageOptions.Image)
             End If
             e.Graphics.DrawRectangle(Pens.Silver, 0, 0, Width - 1, Height - 1)
         End Sub

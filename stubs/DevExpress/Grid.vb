@@ -1,4 +1,4 @@
-' Stands in for DevExpress.XtraGrid (GridControl, GridColumn, GridView, BandedGridView, AdvBandedGridView, GridBand),
+' Stands in for DevExpress.XtraGrid (GridControl, GridColumn, GridView, AdvBandedGridView, GridBand),
 ' shown through a DataGridView with a painted header (bands, column captions) and an optional row of filter boxes.
 
 Namespace DevExpress.XtraGrid
@@ -45,7 +45,7 @@ Namespace DevExpress.XtraGrid
                 If value IsNot Nothing AndAlso value.GridControl IsNot Me Then value.GridControl = Me Else V()?.Rebuild()
             End Set
         End Property
-        ''' <summary>A DataTable (or DataView); setting it re-shows the rows.</summary>
+        ''' <summary>A DataTable; setting it re-shows the rows.</summary>
         Public Property DataSource As Object
             Get
                 Return _ds
@@ -118,8 +118,6 @@ End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Base
     Public Enum ShowFilterPanelMode
-        [Default]
-        ShowAlways
         Never
     End Enum
     Public Class FocusedRowObjectChangedEventArgs
@@ -160,19 +158,15 @@ End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Grid
     Public Enum GridMultiSelectMode
-        RowSelect
-        CellSelect
         CheckBoxRowSelect
     End Enum
     Public Class RowCellStyleEventArgs
         Inherits EventArgs
-        Public Sub New(rowHandle As Integer, column As GridColumn, cellValue As Object, appearance As AppearanceObject)
-            Me.RowHandle = rowHandle
+        Public Sub New(column As GridColumn, cellValue As Object, appearance As AppearanceObject)
             Me.Column = column
             Me.CellValue = cellValue
             Me.Appearance = appearance
         End Sub
-        Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Column As GridColumn
         Public ReadOnly Property CellValue As Object
         Public ReadOnly Property Appearance As AppearanceObject
@@ -185,7 +179,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Info As New ViewInfo.IndicatorObjectInfoArgs
     End Class
-    Public Delegate Sub RowIndicatorCustomDrawEventHandler(sender As Object, e As RowIndicatorCustomDrawEventArgs)
 
     Public Class GridViewAppearances
         Public ReadOnly Property BandPanel As New AppearanceObject
@@ -201,7 +194,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowAutoFilterRow As Boolean
         Public Property ShowIndicator As Boolean = True
         Public Property RowAutoHeight As Boolean
-        Public Property ShowColumnHeaders As Boolean = True
+        Public Property ShowColumnHeaders As Boolean
         Public Property ShowFooter As Boolean
         Public Property ShowGroupPanel As Boolean
         Public Property ColumnAutoWidth As Boolean
@@ -211,18 +204,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowFilterPanelMode As Base.ShowFilterPanelMode
     End Class
     Public Class GridOptionsBehavior
-        Public Property Editable As Boolean = True
+        Public Property Editable As Boolean
         Public Property AutoExpandAllGroups As Boolean
     End Class
     Public Class GridOptionsCustomization
-        Public Property AllowColumnMoving As Boolean = True
-        Public Property AllowColumnResizing As Boolean = True
-        Public Property AllowFilter As Boolean = True
-        Public Property AllowGroup As Boolean = True
-        Public Property AllowSort As Boolean = True
+        Public Property AllowColumnMoving As Boolean
+        Public Property AllowColumnResizing As Boolean
+        Public Property AllowFilter As Boolean
+        Public Property AllowGroup As Boolean
+        Public Property AllowSort As Boolean
     End Class
     Public Class GridOptionsDetail
-        Public Property EnableMasterViewMode As Boolean = True
+        Public Property EnableMasterViewMode As Boolean
     End Class
     Public Class GridOptionsSelection
         Public Property MultiSelect As Boolean
@@ -235,7 +228,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     ''' </summary>
     Public Class GridView
         Inherits Base.BaseView
-        Private _cdri As RowIndicatorCustomDrawEventHandler
         Private _indW As Integer = -1
         Private ReadOnly rowsList As New List(Of DataRow)
         Private shownCols As New List(Of GridColumn)
@@ -274,47 +266,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event RowCellStyle(sender As Object, e As RowCellStyleEventArgs)
         Public Event FocusedRowObjectChanged(sender As Object, e As Base.FocusedRowObjectChangedEventArgs)
         ''' <summary>Raised for each row header; the DisplayText a handler sets is shown in it.</summary>
-        Public Custom Event CustomDrawRowIndicator As RowIndicatorCustomDrawEventHandler
-            AddHandler(value As RowIndicatorCustomDrawEventHandler)
-                _cdri = DirectCast([Delegate].Combine(_cdri, value), RowIndicatorCustomDrawEventHandler)
-                Indicators()
-            End AddHandler
-            RemoveHandler(value As RowIndicatorCustomDrawEventHandler)
-                _cdri = DirectCast([Delegate].Remove(_cdri, value), RowIndicatorCustomDrawEventHandler)
-            End RemoveHandler
-            RaiseEvent(sender As Object, e As RowIndicatorCustomDrawEventArgs)
-                If _cdri IsNot Nothing Then _cdri(sender, e)
-            End RaiseEvent
-        End Event
+        Public Event CustomDrawRowIndicator(sender As Object, e As RowIndicatorCustomDrawEventArgs)
 
         ' ---- data access ----
         Private ReadOnly Property Table As DataTable
             Get
-                Dim ds = If(GridControl Is Nothing, Nothing, GridControl.DataSource)
-                If TypeOf ds Is DataView Then Return DirectCast(ds, DataView).Table
-                Return TryCast(ds, DataTable)
+                Return TryCast(GridControl?.DataSource, DataTable)
             End Get
         End Property
-        Private Shared Function Raw(r As DataRow, field As String) As Object
-            If r Is Nothing OrElse String.IsNullOrEmpty(field) OrElse Not r.Table.Columns.Contains(field) Then Return Nothing
-            Return r(field)
+        ''' <summary>The shown text of a value: a date as a short date, no value as "".</summary>
+        Private Shared Function Format(v As Object) As String
+            Return If(TypeOf v Is Date, CDate(v).ToString("d"), If(v?.ToString(), ""))
         End Function
-        Friend Shared Function Format(v As Object, c As GridColumn) As String
-            If v Is Nothing OrElse v Is DBNull.Value Then Return ""
-            Dim fs = c.DisplayFormat.FormatString
-            If Not String.IsNullOrEmpty(fs) AndAlso TypeOf v Is IFormattable Then
-                Return If(fs.Contains("{"), String.Format(fs, v), DirectCast(v, IFormattable).ToString(fs, Nothing))
-            End If
-            If TypeOf v Is Date Then Return CDate(v).ToString("d")
-            Return v.ToString()
+        Private Shared Function IsCheck(c As GridColumn) As Boolean
+            Return TypeOf c.ColumnEdit Is RepositoryItemCheckEdit
         End Function
-        Private Function IsCheck(c As GridColumn) As Boolean
-            If TypeOf c.ColumnEdit Is RepositoryItemCheckEdit Then Return True
-            Dim t = Table
-            Return t IsNot Nothing AndAlso t.Columns.Contains(c.FieldName) AndAlso t.Columns(c.FieldName).DataType Is GetType(Boolean)
-        End Function
-        Private Function SelectBoxes() As Boolean
-            Return OptionsSelection.MultiSelect AndAlso OptionsSelection.MultiSelectMode = GridMultiSelectMode.CheckBoxRowSelect
+        ''' <summary>1 with a first column of tick boxes (MultiSelect, in the only mode CheckBoxRowSelect), else 0.</summary>
+        Private Function BoxColumns() As Integer
+            Return If(OptionsSelection.MultiSelect, 1, 0)
         End Function
 
         Public Function GetDataRow(rowHandle As Integer) As DataRow
@@ -322,13 +291,13 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Function
         ''' <summary>The bound value (DBNull as stored) of that row's field, found ignoring case; Nothing for no row or field.</summary>
         Public Function GetRowCellValue(rowHandle As Integer, fieldName As String) As Object
-            Return Raw(GetDataRow(rowHandle), fieldName)
+            Return Util.Field(GetDataRow(rowHandle), fieldName)
         End Function
         Public Function GetFocusedRowCellValue(fieldName As String) As Object
             Return GetRowCellValue(focused, fieldName)
         End Function
         Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
-            Return Format(Raw(GetDataRow(rowHandle), column.FieldName), column)
+            Return Format(GetRowCellValue(rowHandle, column.FieldName))
         End Function
         Public ReadOnly Property RowCount As Integer
             Get
@@ -340,30 +309,24 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Return New List(Of GridColumn)(shownCols)
             End Get
         End Property
-        ''' <summary>With CheckBoxRowSelect the ticked rows, else the focused row.</summary>
+        ''' <summary>The ticked rows.</summary>
         Public Function GetSelectedRows() As Integer()
             Dim res As New List(Of Integer)
-            If SelectBoxes() Then
-                For i = 0 To rowsList.Count - 1
-                    If ticked.Contains(rowsList(i)) Then res.Add(i)
-                Next
-            ElseIf focused >= 0 Then
-                res.Add(focused)
-            End If
+            For i = 0 To rowsList.Count - 1
+                If ticked.Contains(rowsList(i)) Then res.Add(i)
+            Next
             Return res.ToArray()
         End Function
         Public Function Focus() As Boolean
-            Return GridControl IsNot Nothing AndAlso GridControl.Dgv.Focus()
+            Return GridControl.Dgv.Focus()
         End Function
         Public Sub ClearColumnsFilter()
             filters.Clear()
-            If GridControl IsNot Nothing Then
-                busy = True
-                For Each tb As Control In GridControl.FilterBar.Controls
-                    tb.Text = ""
-                Next
-                busy = False
-            End If
+            busy = True
+            For Each tb As Control In GridControl.FilterBar.Controls
+                tb.Text = ""
+            Next
+            busy = False
             Refill()
         End Sub
         ''' <summary>Index of the focused row in the shown order; -1 when there is none.</summary>
@@ -377,20 +340,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Property
         Private Sub SetFocus(i As Integer, prev As DataRow)
             focused = If(i >= 0 AndAlso i < rowsList.Count, i, -1)
-            If GridControl IsNot Nothing Then
-                Dim g = GridControl.Dgv
-                busy = True
-                Try
-                    If focused >= 0 AndAlso focused < g.Rows.Count AndAlso g.Columns.Count > 0 Then
-                        g.CurrentCell = g.Rows(focused).Cells(0)
-                    Else
-                        g.ClearSelection()
-                    End If
-                Catch
-                Finally
-                    busy = False
-                End Try
-            End If
+            Dim g = GridControl.Dgv
+            busy = True
+            Try
+                If focused >= 0 AndAlso focused < g.Rows.Count AndAlso g.Columns.Count > 0 Then
+                    g.CurrentCell = g.Rows(focused).Cells(0)
+                Else
+                    g.ClearSelection()
+                End If
+            Catch
+            Finally
+                busy = False
+            End Try
             If GetDataRow(focused) IsNot prev Then RaiseEvent FocusedRowObjectChanged(Me, New Base.FocusedRowObjectChangedEventArgs)
         End Sub
         Friend Function NextVisibleIndex(except As GridColumn) As Integer
@@ -483,13 +444,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If InitLevel > 0 OrElse GridControl Is Nothing Then Return
             Dim gc = GridControl, g = gc.Dgv, t = Table, ov = OptionsView
             If t IsNot lastTable Then ticked.Clear() : lastTable = t
-            If t IsNot Nothing AndAlso Columns.Count = 0 Then
-                InitLevel += 1
-                For Each dc As DataColumn In t.Columns
-                    Columns.Add(New GridColumn With {.FieldName = dc.ColumnName, .Caption = dc.ColumnName, .Visible = True})
-                Next
-                InitLevel -= 1
-            End If
             busy = True
             Try
                 shownCols = ComputeColumns()
@@ -504,7 +458,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 If ap.FocusedRow.Options.UseBackColor Then g.DefaultCellStyle.SelectionBackColor = ap.FocusedRow.BackColor
                 If ap.FocusedRow.Options.UseForeColor Then g.DefaultCellStyle.SelectionForeColor = ap.FocusedRow.ForeColor
                 If ov.EnableAppearanceOddRow AndAlso ap.OddRow.Options.UseBackColor Then g.AlternatingRowsDefaultCellStyle.BackColor = ap.OddRow.BackColor
-                If SelectBoxes() Then g.Columns.Add(New DataGridViewCheckBoxColumn With {.Width = 30, .SortMode = DataGridViewColumnSortMode.NotSortable})
+                If BoxColumns() = 1 Then g.Columns.Add(New DataGridViewCheckBoxColumn With {.Width = 30, .SortMode = DataGridViewColumnSortMode.NotSortable})
                 For Each c In shownCols
                     Dim dc As DataGridViewColumn = If(IsCheck(c), New DataGridViewCheckBoxColumn, CType(New DataGridViewTextBoxColumn, DataGridViewColumn))
                     dc.Width = Math.Max(c.Width, 20)
@@ -512,7 +466,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     If TypeOf c.ColumnEdit Is RepositoryItemMemoEdit Then dc.DefaultCellStyle.WrapMode = DataGridViewTriState.True
                     g.Columns.Add(dc)
                 Next
-                gc.Header.Visible = ov.ShowColumnHeaders
                 gc.Header.Height = BandDepth() * BandRowHeight() + If(ColumnPanelRowHeight > 0, ColumnPanelRowHeight, 26)
                 Dim fb = gc.FilterBar
                 While fb.Controls.Count > 0
@@ -541,7 +494,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Private Function Passes(r As DataRow) As Boolean
             For Each kv In filters
                 If kv.Value <> "" AndAlso shownCols.Contains(kv.Key) AndAlso
-                   Format(Raw(r, kv.Key.FieldName), kv.Key).IndexOf(kv.Value, StringComparison.CurrentCultureIgnoreCase) < 0 Then Return False
+                   Format(Util.Field(r, kv.Key.FieldName)).IndexOf(kv.Value, StringComparison.CurrentCultureIgnoreCase) < 0 Then Return False
             Next
             Return True
         End Function
@@ -563,11 +516,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Next
                 If sortCol IsNot Nothing AndAlso shownCols.Contains(sortCol) Then
                     Dim f = sortCol.FieldName, sgn = If(sortDesc, -1, 1)
-                    rowsList.Sort(Function(a, b) sgn * CompareValues(Raw(a, f), Raw(b, f)))
+                    rowsList.Sort(Function(a, b) sgn * CompareValues(Util.Field(a, f), Util.Field(b, f)))
                 End If
             End If
             Dim chk = shownCols.ConvertAll(Function(c) IsCheck(c))
-            Dim off = If(SelectBoxes(), 1, 0)
+            Dim off = BoxColumns()
             busy = True
             Try
                 g.Rows.Clear()
@@ -576,17 +529,17 @@ Namespace DevExpress.XtraGrid.Views.Grid
                     Dim vals(shownCols.Count + off - 1) As Object
                     If off = 1 Then vals(0) = ticked.Contains(r)
                     For j = 0 To shownCols.Count - 1
-                        Dim v = Raw(r, shownCols(j).FieldName)
-                        vals(j + off) = If(chk(j), CObj(Util.ToBool(v)), Format(v, shownCols(j)))
+                        Dim v = Util.Field(r, shownCols(j).FieldName)
+                        vals(j + off) = If(chk(j), CObj(TypeOf v Is Boolean AndAlso CBool(v)), Format(v))
                     Next
                     g.Rows.Add(vals)
                     If RowCellStyleEvent Is Nothing Then Continue For
                     For j = 0 To shownCols.Count - 1
                         Dim a As New AppearanceObject
-                        RaiseEvent RowCellStyle(Me, New RowCellStyleEventArgs(i, shownCols(j), Raw(r, shownCols(j).FieldName), a))
+                        RaiseEvent RowCellStyle(Me, New RowCellStyleEventArgs(shownCols(j), Util.Field(r, shownCols(j).FieldName), a))
                         Dim st = g.Rows(i).Cells(j + off).Style
-                        If a.Options.UseBackColor Then st.BackColor = a.BackColor
-                        If a.Options.UseForeColor Then st.ForeColor = a.ForeColor
+                        st.BackColor = Util.Back(a, st.BackColor)
+                        st.ForeColor = Util.Fore(a, st.ForeColor)
                     Next
                 Next
                 If OptionsView.RowAutoHeight Then AutoHeights(g)
@@ -610,11 +563,11 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Next
         End Sub
         Private Sub Indicators()
-            If GridControl Is Nothing OrElse _cdri Is Nothing Then Return
+            If CustomDrawRowIndicatorEvent Is Nothing Then Return
             Dim g = GridControl.Dgv
             For i = 0 To Math.Min(rowsList.Count, g.Rows.Count) - 1
                 Dim e As New RowIndicatorCustomDrawEventArgs(i)
-                _cdri(Me, e)
+                RaiseEvent CustomDrawRowIndicator(Me, e)
                 g.Rows(i).HeaderCell.Value = e.Info.DisplayText
             Next
         End Sub
@@ -638,37 +591,35 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Return res
         End Function
         Friend Sub Place()
-            If GridControl Is Nothing Then Return
-            Dim xs = ColumnXs(), off = If(SelectBoxes(), 1, 0), k = off
+            Dim xs = ColumnXs(), off = BoxColumns(), k = off
             For Each tb As Control In GridControl.FilterBar.Controls
                 If k < xs.Count Then tb.SetBounds(xs(k).X, 1, xs(k).Width, 22) : tb.Visible = xs(k).X >= Corner()
                 k += 1
             Next
             GridControl.Header.Invalidate()
         End Sub
-        Friend Shared Sub Cell(gr As Graphics, r As Rectangle, text As String, font As Font, fore As Color, back As Color)
-            Using b As New SolidBrush(back)
+        ''' <summary>Paints a header cell in that appearance; back is the colour when the appearance sets none.</summary>
+        Friend Sub Cell(gr As Graphics, r As Rectangle, text As String, a As AppearanceObject, back As Color)
+            Using b As New SolidBrush(Util.Back(a, back))
                 gr.FillRectangle(b, r)
             End Using
             gr.DrawRectangle(Pens.Silver, r.X, r.Y, r.Width - 1, r.Height - 1)
-            TextRenderer.DrawText(gr, text, font, Rectangle.Inflate(r, -2, -1), fore, TextFormatFlags.WordBreak Or TextFormatFlags.HorizontalCenter Or
-                                  TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
+            TextRenderer.DrawText(gr, text, Util.Use(a, GridControl.Font), Rectangle.Inflate(r, -2, -1), Util.Fore(a, SystemColors.ControlText),
+                                  TextFormatFlags.WordBreak Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
         End Sub
         Friend Sub PaintHeader(gr As Graphics)
-            Dim xs = ColumnXs(), off = If(SelectBoxes(), 1, 0)
+            Dim xs = ColumnXs(), off = BoxColumns()
             If xs.Count <> shownCols.Count + off Then Return
             Dim hp = Appearance.HeaderPanel, h = GridControl.Header.Height, top = BandDepth() * BandRowHeight()
-            Dim font = Util.Use(hp, GridControl.Font)
-            Dim fore = If(hp.Options.UseForeColor, hp.ForeColor, SystemColors.ControlText)
-            Dim back = If(hp.Options.UseBackColor, hp.BackColor, Color.FromArgb(240, 242, 245))
+            Dim back = Util.Back(hp, Color.FromArgb(240, 242, 245))
             gr.Clear(back)
-            If off = 1 Then Cell(gr, New Rectangle(xs(0).X, 0, xs(0).Width, h), "✓", font, fore, back)
+            If off = 1 Then Cell(gr, New Rectangle(xs(0).X, 0, xs(0).Width, h), "✓", hp, back)
             PaintBands(gr, xs, off)
             For j = 0 To shownCols.Count - 1
                 Dim c = shownCols(j)
                 Dim txt = If(String.IsNullOrEmpty(c.Caption), c.FieldName, c.Caption)
                 If c Is sortCol Then txt &= If(sortDesc, " ▼", " ▲")
-                Cell(gr, New Rectangle(xs(j + off).X, top, xs(j + off).Width, h - top), txt, font, fore, back)
+                Cell(gr, New Rectangle(xs(j + off).X, top, xs(j + off).Width, h - top), txt, hp, back)
             Next
             Using b As New SolidBrush(back)
                 gr.FillRectangle(b, 0, 0, Corner(), h)
@@ -678,11 +629,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
             Dim g = GridControl.Dgv
             Return If(g.RowHeadersVisible, g.RowHeadersWidth, 0)
         End Function
-        ''' <summary>Header mouse: 0 down, 1 move, 2 up. Drag a column edge to resize; click a caption to sort (AllowSort).</summary>
+        ''' <summary>Header mouse: 0 down, 1 move, 2 up. Drag a column edge to resize; click a caption to sort.</summary>
         Friend Sub HeaderMouse(e As MouseEventArgs, kind As Integer)
-            If GridControl Is Nothing Then Return
-            Dim xs = ColumnXs(), off = If(SelectBoxes(), 1, 0), top = BandDepth() * BandRowHeight(), edge = -1
-            If e.Y >= top AndAlso OptionsCustomization.AllowColumnResizing Then
+            Dim xs = ColumnXs(), off = BoxColumns(), top = BandDepth() * BandRowHeight(), edge = -1
+            If e.Y >= top Then
                 For k = off To xs.Count - 1
                     If Math.Abs(e.X - xs(k).Right) <= 3 Then edge = k
                 Next
@@ -717,10 +667,10 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 For Each r In rowsList
                     If all Then ticked.Remove(r) Else ticked.Add(r)
                 Next
-            ElseIf OptionsCustomization.AllowSort Then
-                If sortCol Is shownCols(j) Then sortDesc = Not sortDesc Else sortCol = shownCols(j) : sortDesc = False
+            ElseIf sortCol Is shownCols(j) Then
+                sortDesc = Not sortDesc
             Else
-                Return
+                sortCol = shownCols(j) : sortDesc = False
             End If
             Refill()
             GridControl.Header.Invalidate()
@@ -728,7 +678,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         ' ---- grid events ----
         Friend Sub GridFocusChanged()
-            If busy OrElse GridControl Is Nothing Then Return
+            If busy Then Return
             Dim c = GridControl.Dgv.CurrentCell
             If c Is Nothing OrElse c.RowIndex = focused Then Return
             Dim prev = GetDataRow(focused)
@@ -736,7 +686,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If GetDataRow(focused) IsNot prev Then RaiseEvent FocusedRowObjectChanged(Me, New Base.FocusedRowObjectChangedEventArgs)
         End Sub
         Friend Sub GridCellClick(row As Integer, col As Integer)
-            If row < 0 OrElse row >= rowsList.Count OrElse col <> 0 OrElse Not SelectBoxes() Then Return
+            If row < 0 OrElse row >= rowsList.Count OrElse col <> 0 OrElse BoxColumns() = 0 Then Return
             Dim r = rowsList(row)
             If Not ticked.Remove(r) Then ticked.Add(r)
             GridControl.Dgv.Rows(row).Cells(0).Value = ticked.Contains(r)
@@ -758,7 +708,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public ReadOnly Property Children As New List(Of GridBand)
     End Class
     ''' <summary>Shows the visible columns of its bands, in band order, with the band captions above them.</summary>
-    Public Class BandedGridView
+    Public Class AdvBandedGridView
         Inherits Grid.GridView
         Public Sub New()
             Bands.OnChange = AddressOf Rebuild
@@ -779,19 +729,16 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                 Collect(ch, res)
             Next
         End Sub
-        Private Function Depth(b As GridBand) As Integer
+        ''' <summary>How many rows of bands these bands take.</summary>
+        Private Shared Function Depth(bands As IEnumerable(Of GridBand)) As Integer
             Dim d = 0
-            For Each ch In b.Children
-                d = Math.Max(d, Depth(ch))
-            Next
-            Return d + 1
-        End Function
-        Friend Overrides Function BandDepth() As Integer
-            Dim d = 0
-            For Each b In Bands
-                d = Math.Max(d, Depth(b))
+            For Each b In bands
+                d = Math.Max(d, Depth(b.Children) + 1)
             Next
             Return d
+        End Function
+        Friend Overrides Function BandDepth() As Integer
+            Return Depth(Bands)
         End Function
         Friend Overrides Function BandRowHeight() As Integer
             Return If(BandPanelRowHeight > 0, BandPanelRowHeight, 24)
@@ -812,13 +759,8 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                 Next
             End If
             If idx <= start OrElse idx > xs.Count Then Return
-            Dim bp = Appearance.BandPanel
             Cell(gr, New Rectangle(xs(start).X, level * bh, xs(idx - 1).Right - xs(start).X, If(b.Children.Count > 0, bh, (depth - level) * bh)),
-                 b.Caption, Util.Use(bp, GridControl.Font), If(bp.Options.UseForeColor, bp.ForeColor, SystemColors.ControlText),
-                 If(bp.Options.UseBackColor, bp.BackColor, Color.FromArgb(232, 236, 242)))
+                 b.Caption, Appearance.BandPanel, Color.FromArgb(232, 236, 242))
         End Sub
-    End Class
-    Public Class AdvBandedGridView
-        Inherits BandedGridView
     End Class
 End Namespace

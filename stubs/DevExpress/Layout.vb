@@ -1,10 +1,8 @@
 ' Stands in for DevExpress.XtraLayout (LayoutControl, LayoutControlGroup, LayoutControlItem): a scrolling vertical stack
-' of captioned, foldable groups and of items that show their Text left of (or above) their control.
+' of captioned, foldable groups and of items that show their Text left of their control.
 
 Namespace DevExpress.XtraLayout
     Public Enum SizeConstraintsType
-        [Default]
-        SupportHorzAlignment
         Custom
     End Enum
 
@@ -47,10 +45,9 @@ Namespace DevExpress.XtraLayout
         Public Property GroupBordersVisible As Boolean = True
         Public Property EnableIndentsWithoutBorders As DefaultBoolean
         Public Property Expanded As Boolean = True
-        Public Function AddItem(item As BaseLayoutItem) As BaseLayoutItem
+        Public Sub AddItem(item As BaseLayoutItem)
             Items.Add(item)
-            Return item
-        End Function
+        End Sub
         Public Sub Add(item As BaseLayoutItem)
             Items.Add(item)
         End Sub
@@ -85,7 +82,7 @@ Namespace DevExpress.XtraLayout
             End Get
             Set(value As LayoutControlGroup)
                 _root = value
-                If value IsNot Nothing Then value.Owner = Me
+                value.Owner = Me
                 Rebuild()
             End Set
         End Property
@@ -108,10 +105,7 @@ Namespace DevExpress.XtraLayout
             canvas.SuspendLayout()
             If Not Controls.Contains(canvas) Then Controls.Add(canvas)
             canvas.Controls.Clear()
-            For Each c In made
-                c.Dispose()
-            Next
-            made.Clear()
+            Util.DisposeAll(made)
             canvas.Frames.Clear()
             Dim w = Math.Max(100, ClientSize.Width - SystemInformation.VerticalScrollBarWidth - 8)
             Dim h = PlaceGroup(_root, 4, 4, w)
@@ -170,7 +164,7 @@ Namespace DevExpress.XtraLayout
         Private Function LabelWidth(g As LayoutControlGroup, w As Integer) As Integer
             Dim lw = 60
             For Each it In g.Items
-                If TypeOf it Is LayoutControlItem AndAlso it.TextVisible AndAlso DirectCast(it, LayoutControlItem).TextLocation <> Locations.Top Then
+                If TypeOf it Is LayoutControlItem AndAlso it.TextVisible Then
                     lw = Math.Max(lw, TextRenderer.MeasureText(it.Text, Font).Width + 8)
                 End If
             Next
@@ -179,30 +173,24 @@ Namespace DevExpress.XtraLayout
 
         Private Function PlaceItem(it As LayoutControlItem, x As Integer, y As Integer, w As Integer, lw As Integer) As Integer
             Dim c = it.Control
-            Dim cx = x, cy = y, cw = w
+            Dim cx = x, cw = w
             Dim withText = it.TextVisible AndAlso Not String.IsNullOrEmpty(it.Text)
-            Dim onTop = withText AndAlso it.TextLocation = Locations.Top
-            If onTop Then
-                Gen(New Label With {.Bounds = New Rectangle(x, y, w, 18), .Text = it.Text})
-                cy += 20
-            ElseIf withText Then
+            If withText Then
                 cx = x + lw + 6
                 cw = w - lw - 6
             End If
             If it.MaxSize.Width > 0 Then cw = Math.Min(cw, it.MaxSize.Width)
             If it.MinSize.Width > 0 Then cw = Math.Max(cw, it.MinSize.Width)
-            Dim ch = If(c Is Nothing, 20, c.Height)
+            Dim ch = c.Height
             If TypeOf c Is XtraEditors.RadioGroup Then ch = DirectCast(c, XtraEditors.RadioGroup).PreferredHeightFor(cw)
             If it.MaxSize.Height > 0 Then ch = Math.Min(ch, it.MaxSize.Height)
             If it.MinSize.Height > 0 Then ch = Math.Max(ch, it.MinSize.Height)
-            If withText AndAlso Not onTop Then
+            If withText Then
                 Gen(New Label With {.Bounds = New Rectangle(x, y, lw, ch), .Text = it.Text, .TextAlign = ContentAlignment.MiddleLeft})
             End If
-            If c IsNot Nothing Then
-                c.SetBounds(cx, cy, cw, ch)
-                canvas.Controls.Add(c)
-            End If
-            Return cy + ch
+            c.SetBounds(cx, y, cw, ch)
+            canvas.Controls.Add(c)
+            Return y + ch
         End Function
 
         Private Class CanvasPanel

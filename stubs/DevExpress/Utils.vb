@@ -3,31 +3,20 @@
 
 Namespace DevExpress.Utils
     Public Enum HorzAlignment
-        [Default]
         Near
         Center
-        Far
     End Enum
     Public Enum VertAlignment
-        [Default]
         Top
         Center
-        Bottom
     End Enum
     Public Enum Locations
-        [Default]
         Left
-        Top
-        Right
-        Bottom
     End Enum
     Public Enum DefaultBoolean
-        [Default]
         [True]
-        [False]
     End Enum
     Public Enum FormatType
-        None
         Numeric
         DateTime
     End Enum
@@ -35,7 +24,6 @@ Namespace DevExpress.Utils
         [Default]
     End Enum
     Public Enum GroupElementLocation
-        [Default]
         AfterText
     End Enum
 
@@ -61,7 +49,7 @@ Namespace DevExpress.Utils
     End Class
     Public Class FormatInfo
         Public Property FormatType As FormatType
-        Public Property FormatString As String = ""
+        Public Property FormatString As String
     End Class
     Public Class ImageOptions
         Public Property Image As Image
@@ -80,7 +68,7 @@ Namespace DevExpress.Utils
         Friend ReadOnly Key As Keys
     End Class
 
-    ''' <summary>A list that tells its owner when items are added, removed or cleared.</summary>
+    ''' <summary>A list that tells its owner when items are added or cleared.</summary>
     Public Class ChangeCollection(Of T)
         Inherits System.Collections.ObjectModel.Collection(Of T)
         Friend OnChange As Action
@@ -97,15 +85,6 @@ Namespace DevExpress.Utils
             OnAdd?.Invoke(item)
             OnChange?.Invoke()
         End Sub
-        Protected Overrides Sub SetItem(index As Integer, item As T)
-            MyBase.SetItem(index, item)
-            OnAdd?.Invoke(item)
-            OnChange?.Invoke()
-        End Sub
-        Protected Overrides Sub RemoveItem(index As Integer)
-            MyBase.RemoveItem(index)
-            OnChange?.Invoke()
-        End Sub
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems()
             OnChange?.Invoke()
@@ -118,29 +97,29 @@ Namespace DevExpress.Utils
             If a Is Nothing OrElse b Is Nothing Then Return a Is b
             Return a.Equals(b) OrElse a.ToString() = b.ToString()
         End Function
-        Function ToBool(v As Object) As Boolean
-            If v Is Nothing OrElse v Is DBNull.Value Then Return False
-            If TypeOf v Is Boolean Then Return CBool(v)
-            Dim d As Double
-            If Double.TryParse(v.ToString(), d) Then Return d <> 0
-            Return String.Equals(v.ToString(), "true", StringComparison.OrdinalIgnoreCase)
+        ''' <summary>The row's value of that field; Nothing for no row or field.</summary>
+        Function Field(r As DataRow, name As String) As Object
+            If r Is Nothing OrElse String.IsNullOrEmpty(name) OrElse Not r.Table.Columns.Contains(name) Then Return Nothing
+            Return r(name)
         End Function
-        ''' <summary>No image, or one without a visible pixel.</summary>
-        Function Blank(img As Image) As Boolean
-            Dim bmp = TryCast(img, Bitmap)
-            If bmp Is Nothing Then Return img Is Nothing
-            For x = 0 To bmp.Width - 1
-                For y = 0 To bmp.Height - 1
-                    If bmp.GetPixel(x, y).A > 0 Then Return False
-                Next
+        ''' <summary>Disposes the controls (which takes them off their parent) and empties the list.</summary>
+        Sub DisposeAll(Of T As Control)(list As List(Of T))
+            For Each c In list
+                c.Dispose()
             Next
-            Return True
-        End Function
+            list.Clear()
+        End Sub
         Function Use(a As AppearanceObject, fallback As Font) As Font
             Return If(a.Options.UseFont AndAlso a.Font IsNot Nothing, a.Font, fallback)
         End Function
-        ''' <summary>Paints a caption bar (group, dock panel); returns the x where the text ends.</summary>
-        Function PaintCaption(g As Graphics, r As Rectangle, text As String, font As Font, fore As Color, img As Image) As Integer
+        Function Fore(a As AppearanceObject, fallback As Color) As Color
+            Return If(a.Options.UseForeColor, a.ForeColor, fallback)
+        End Function
+        Function Back(a As AppearanceObject, fallback As Color) As Color
+            Return If(a.Options.UseBackColor, a.BackColor, fallback)
+        End Function
+        ''' <summary>Paints a caption bar (group, dock panel).</summary>
+        Sub PaintCaption(g As Graphics, r As Rectangle, text As String, font As Font, fore As Color, img As Image)
             Using b As New SolidBrush(Color.FromArgb(228, 233, 240))
                 g.FillRectangle(b, r)
             End Using
@@ -151,8 +130,7 @@ Namespace DevExpress.Utils
             End If
             TextRenderer.DrawText(g, text, font, New Rectangle(x, r.Y, Math.Max(0, r.Right - x), r.Height), fore,
                                   TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.EndEllipsis)
-            Return x + TextRenderer.MeasureText(text, font).Width
-        End Function
+        End Sub
     End Module
 End Namespace
 
@@ -185,22 +163,16 @@ Namespace DevExpress.XtraEditors.ButtonsPanelControl
                        toolTip As String, width As Integer, enabled As Boolean, superTip As Object, useCaption As Boolean,
                        isChecked As Boolean, useImage As Boolean, tag As Object, groupIndex As Integer)
             Me.Caption = caption
-            Me.ImageOptions = imageOptions
         End Sub
-        Friend ReadOnly Caption As String, ImageOptions As ButtonImageOptions
+        Friend ReadOnly Caption As String
     End Class
 End Namespace
 
 Namespace DevExpress.XtraBars.Docking2010
     Public Enum ButtonStyle
         PushButton
-        CheckButton
     End Enum
     Public Class BaseButtonEventArgs
         Inherits EventArgs
-        Public Sub New(button As XtraEditors.ButtonPanel.IBaseButton)
-            Me.Button = button
-        End Sub
-        Public ReadOnly Property Button As XtraEditors.ButtonPanel.IBaseButton
     End Class
 End Namespace
