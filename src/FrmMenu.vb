@@ -20,7 +20,7 @@ Public Class FrmMenu
     End Sub
 
     Private Sub Ekle(metin As String, ac As Action)
-        Dim btn As New Button With {.Text = metin, .Name = "btn" & Controls.Count, .Bounds = New Rectangle(8, 8 + Controls.Count * 44, 264, 36)}
+        Dim btn As New Button With {.Text = metin, .Bounds = New Rectangle(8, 8 + Controls.Count * 44, 264, 36)}
         AddHandler btn.Click, Sub() ac()
         Controls.Add(btn)
     End Sub
