@@ -48,18 +48,7 @@ Namespace ObredexCommon.Obredex.Editors
 
         Public Sub EventObject(view As DevExpress.XtraGrid.Views.Grid.GridView, formName As String)
             Dim dosya As String = System.IO.Path.Combine(Klasor, Kullanici & "_" & formName & "_" & view.Name & ".xml")
-            Dim frm As Form = view.GridControl.FindForm()
-            If frm IsNot Nothing Then
-                Bagla(frm, view, dosya)
-            Else
-                Dim h As EventHandler = Nothing
-                h = Sub(s As Object, e As EventArgs)
-                        RemoveHandler view.GridControl.HandleCreated, h
-                        Dim f As Form = view.GridControl.FindForm()
-                        If f IsNot Nothing Then Bagla(f, view, dosya)
-                    End Sub
-                AddHandler view.GridControl.HandleCreated, h
-            End If
+            Bagla(view.GridControl.FindForm(), view, dosya)
         End Sub
 
         Private Sub Bagla(frm As Form, view As DevExpress.XtraGrid.Views.Grid.GridView, dosya As String)
