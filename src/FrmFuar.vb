@@ -342,9 +342,10 @@ Public Class FrmFuar
                 ' separate UPDATE once the save returns the record number.
                 EkAlanlariKaydet(result(0).RefNo)
             End If
-
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Mesaj(Msg.Saved, False)
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
@@ -393,7 +394,7 @@ Public Class FrmFuar
 
             FormOlustur()
         Catch ex As Exception
-
+            Msg.Hata(ex)
         End Try
     End Sub
 

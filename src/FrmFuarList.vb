@@ -351,6 +351,7 @@ Public Class FrmFuarList
             f.Eski(CInt(AdvBandedGridView1.GetFocusedRowCellValue("ID")))
             f.Show()
         Catch ex As Exception
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -389,6 +390,7 @@ Public Class FrmFuarList
             Dim e2x As New ObredexForms.FrmExport(Me.AdvBandedGridView1, Me.Text)
             e2x.ShowDialog()
         Catch ex As Exception
+            Msg.Hata(ex)
         End Try
     End Sub
 

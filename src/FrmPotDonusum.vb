@@ -163,7 +163,7 @@ Public Class FrmPotDonusum
                     VALUES(0,@POTKOD,'" & Now.ToString("yyyyMMdd") & "',2,'Not',@NOTLAR,0,'','',@KULKOD,@KULKOD,
                     @TARIH,'" & Now.ToString("yyyyMMdd HH:mm:ss") & "','" & Moduller.SatinAlma + Moduller.Cari & "',1,@NOTLAR)"
             cmd.ExecuteNonQuery()
-            cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKTILG(TEKAKTILGSATKOD,TEKAKTILGREFNO,TEKAKTILGKOD,TEKAKTILGTAMAM,TEKAKTILGSIRANO,TEKAKTILGFIRMA,TEKAKTILGMODUL) VALUES(@KULKOD,0,@POTKOD,1,1,0,'" & Moduller.SatinAlma + Moduller.Cari & "')"
+            cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKTILG(TEKAKTILGSATKOD,TEKAKTILGREFNO,TEKAKTILGKOD,TEKAKTILGTAMAM,TEKAKTILGSIRANO,TEKAKTILGFIRMA,TEKAKTILGMODUL) VALUES(@KULKOD,0,@POTKOD,1,2,0,'" & Moduller.SatinAlma + Moduller.Cari & "')"
             cmd.ExecuteNonQuery()
             Msg.Mesaj(Msg.Saved, False)
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -309,14 +309,13 @@ WHERE
             LIKE N'%' + k.kelimeSimple + N'%'
     );
 "
-            ' Any failure in Load is swallowed and leaves the grid empty without a message.
             Dim dt As New DataTable
             Dim da As New SqlClient.SqlDataAdapter(cmd)
             da.Fill(dt)
             GridControl1.DataSource = dt
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
-
+            Msg.Hata(ex)
         End Try
     End Sub
 
@@ -422,7 +421,7 @@ WHERE
                 Msg.Hata(ex)
             End Try
         Catch ex As Exception
-
+            Msg.Hata(ex)
         End Try
     End Sub
 End Class

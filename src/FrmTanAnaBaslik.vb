@@ -139,6 +139,7 @@ Public Class FrmTanAnaBaslik
             ' After saving, the form starts a new blank entry with the next order number.
             Yeni()
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
@@ -194,7 +195,7 @@ Public Class FrmTanAnaBaslik
                 txtId.Text = dr("ID")
                 txtBaslikAdi.Text = dr("BASLIKADI")
                 txtSiraNo.Text = dr("SIRANO")
-                chkAktif.Checked = If(CInt(dr("AKTIF")) = 1, 1, 0)
+                chkAktif.Checked = If(Not IsDBNull(dr("AKTIF")) AndAlso CInt(dr("AKTIF")) = 1, 1, 0)
                 oku.Close()
             Else
                 oku.Close()
@@ -206,6 +207,7 @@ Public Class FrmTanAnaBaslik
             Bekle = False
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
@@ -236,6 +238,7 @@ Public Class FrmTanAnaBaslik
 
             If Msg.Sor(Msg.AskDelete, True) = DialogResult.OK Then
             Else
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Exit Sub
             End If
 

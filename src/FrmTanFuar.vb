@@ -15,8 +15,8 @@ Public Class FrmTanFuar
     Dim con As New ObredexCommon.Obredex.Convert
     ''' <summary>
     ''' When True, starting a new entry, loading another row and closing the form all ask for
-    ''' confirmation first. Reloading, loading a row, saving, deleting and any editor change set it
-    ''' back to False.
+    ''' confirmation first. Any editor change sets it; reloading, loading a row, a new entry,
+    ''' saving and deleting set it back to False.
     ''' </summary>
     Dim bekle As Boolean = False
 
@@ -67,7 +67,7 @@ Public Class FrmTanFuar
             ' New entries start marked as the default. Saving one clears the flag on every other
             ' fair.
             chkVarsayilan.Checked = True
-
+            bekle = False
         Catch ex As Exception
             Msg.Hata(ex)
         End Try
@@ -247,6 +247,7 @@ Public Class FrmTanFuar
             Liste()
             bekle = False
         Catch ex As Exception
+            If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Msg.Hata(ex)
         End Try
     End Sub
@@ -257,7 +258,7 @@ Public Class FrmTanFuar
     ''' </summary>
     Private Sub txtWebSitesi_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtWebSitesi.EditValueChanged, txtUlke.EditValueChanged, txtStand.EditValueChanged, txtOrganizator.EditValueChanged, txtKonu.EditValueChanged, txtIl.EditValueChanged, txtID.EditValueChanged, txtYer.EditValueChanged, txtFuarAdi.EditValueChanged, txtAdres.EditValueChanged, txtBitTar.EditValueChanged, txtBasTar.EditValueChanged, chkVarsayilan.EditValueChanged
         Try
-            bekle = False
+            bekle = True
         Catch ex As Exception
 
         End Try
@@ -316,6 +317,7 @@ Public Class FrmTanFuar
 
             If Msg.Sor(Msg.AskDelete, True) = DialogResult.OK Then
             Else
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Exit Sub
             End If
             ' The delete runs on its own, with no transaction.

@@ -17,7 +17,7 @@ Public Class FuarListTests
         Return dgv.Rows(Satir(list.AdvBandedGridView1, "ID", id)).Cells(j + 1).Style.BackColor
     End Function
 
-    ' Job 12: one row per meeting, a band per active main heading with a column per active sub heading, answers joined.
+    ' Job 12: one row per meeting (two on one date too), a band per active main heading with a column per active sub heading, answers joined.
     <Fact>
     Public Sub Liste_BasliklarVeBirlesikCevaplar()
         Dim anaAd = Yeni("Ana"), altAd = Yeni("Alt")
@@ -25,12 +25,13 @@ Public Class FuarListTests
         Dim alt = Function(ad As String, aktif As Integer) CInt(Deger("INSERT INTO FUARDB..TFUARTANALTBASLIK (ANABASLIKID,BASLIKADI,SECENEKTIPI,SIRANO,AKTIF) " &
             "VALUES (@p0,@p1,1,1,@p2) SELECT SCOPE_IDENTITY()", ana, ad, aktif))
         Dim aktifAlt = alt(altAd, 1), pasifAlt = alt(Yeni("Pasif"), 0)
-        Dim id = Fis(Yeni("Firma"))
-        Calistir("INSERT INTO FUARDB..TFUARHAR (FISID,ANABASLIKID,ALTBASLIKID,DEGER) VALUES (@p0,@p1,@p2,'A'),(@p0,@p1,@p2,'B'),(@p0,@p1,@p3,'gizli')", id, ana, aktifAlt, pasifAlt)
+        Dim id = Fis(Yeni("Firma")), ayniGun = Fis(Yeni("Firma"))
+        Calistir("UPDATE FUARDB..TFUARFIS SET TARIH=@p2 WHERE ID IN (@p0,@p1)", id, ayniGun, Now.Date)
+        Calistir("INSERT INTO FUARDB..TFUARHAR (FISID,ANABASLIKID,ALTBASLIKID,DEGER) VALUES (@p0,@p1,@p2,'A'),(@p4,@p1,@p2,'C'),(@p0,@p1,@p2,'B'),(@p4,@p1,@p2,'D'),(@p0,@p1,@p3,'gizli')", id, ana, aktifAlt, pasifAlt, ayniGun)
         Using list = Ac(New TorvaRex.FrmFuarList)
             Dim v = list.AdvBandedGridView1
-            Assert.Equal(1, Enumerable.Range(0, v.RowCount).Count(Function(i) v.GetRowCellValue(i, "ID").ToString = id.ToString))
-            Assert.Equal("A; B", Hucre(list, id, $"DEGER_{ana}_{aktifAlt}"))
+            Assert.Equal({1, 1}, {id, ayniGun}.Select(Function(f) Enumerable.Range(0, v.RowCount).Count(Function(i) v.GetRowCellValue(i, "ID").ToString = f.ToString)))
+            Assert.Equal({"A; B", "C; D"}, {id, ayniGun}.Select(Function(f) Hucre(list, f, $"DEGER_{ana}_{aktifAlt}")))
             Assert.Null(Hucre(list, id, $"DEGER_{ana}_{pasifAlt}"))
             Assert.Equal({altAd}, v.Bands.Single(Function(b) b.Caption = anaAd).Children.Select(Function(b) b.Caption))
         End Using

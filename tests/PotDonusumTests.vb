@@ -122,7 +122,7 @@ Public Class PotDonusumTests
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM FUARDB..SIRKETLOG WHERE SIRLOGKYTKODU=@p0", kod)))
         Assert.Equal(kod, Deger("SELECT POTKOD FROM FUARDB..TFUARFIS WHERE ID=@p0", id))
         Assert.Equal({1, 2}, Satirlar("SELECT TEKAKTSIRANO FROM FUARDB..TEKAKT WHERE TEKAKTKOD=@p0 ORDER BY 1", kod).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
-        Assert.Equal(2, CInt(Deger("SELECT COUNT(*) FROM FUARDB..TEKAKTILG WHERE TEKAKTILGKOD=@p0", kod)))
+        Assert.Equal({1, 2}, Satirlar("SELECT TEKAKTILGSIRANO FROM FUARDB..TEKAKTILG WHERE TEKAKTILGKOD=@p0 ORDER BY 1", kod).Rows.Cast(Of DataRow).Select(Function(r) CInt(r(0))))
     End Sub
 
     ' Save's refusals: an empty code and a code already in SATKART write nothing.

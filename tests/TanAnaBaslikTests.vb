@@ -29,6 +29,19 @@ Public Class TanAnaBaslikTests
         End Using
     End Sub
 
+    ' A heading stored with no active flag loads, unticked, with no error.
+    <Fact>
+    Public Sub CiftTikla_AktifiBosKaydiYukler()
+        Dim ad = Yeni("Ana")
+        Dim id = CInt(Deger("INSERT INTO FUARDB..TFUARTANANABASLIK (BASLIKADI,SIRANO) VALUES (@p0,1) SELECT SCOPE_IDENTITY()", ad)).ToString
+        Using frm = Ac(New TorvaRex.FrmTanAnaBaslik), kutu As New Kutular()
+            frm.chkAktif.Checked = True
+            CiftTikla(frm.GridControl1, Satir(frm.GridViewAnaBaslik, "ID", id))
+            Assert.Equal({id, ad, "False"}, {frm.txtId.Text, frm.txtBaslikAdi.Text, frm.chkAktif.Checked.ToString})
+            Assert.Empty(kutu.Metinler)
+        End Using
+    End Sub
+
     ' Save refuses an empty name (message, focus); an insert with an empty or 0 order number takes the next one.
     <Fact>
     Public Sub Kaydet_BosAdiReddederBosSirayiTamamlar()

@@ -105,6 +105,26 @@ Public Class TanFuarTests
         End Using
     End Sub
 
+    ' With unsaved edits New, a double-click and Close ask first: Cancel keeps the edits and the form; a blank form asks nothing.
+    <Fact>
+    Public Sub Degisiklikte_YeniCiftTiklaVeKapatSorar()
+        Dim ad = Yeni("Fuar"), m As New ObredexCommon.Obredex.Editors.Messages()
+        FuarEkle(ad)
+        Using kutu As New Kutular(DialogResult.Cancel, DialogResult.Cancel, DialogResult.Cancel, DialogResult.OK)
+            Dim frm = Ac(New TorvaRex.FrmTanFuar)
+            Tikla(frm, "Yeni")
+            frm.txtIl.Text = "Ankara"
+            Tikla(frm, "Yeni")
+            CiftTikla(frm.GridControl1, Satir(frm.GridViewFuar, "ADI", ad))
+            Assert.Equal({"", "Ankara"}, {frm.txtID.Text, frm.txtIl.Text})
+            Tikla(frm, "Kapat")
+            Assert.True(frm.Visible)
+            Tikla(frm, "Kapat")
+            Assert.True(frm.IsDisposed)
+            Assert.Equal({m.AskNew, m.AskNew, m.AskClose, m.AskClose}, kutu.Metinler)
+        End Using
+    End Sub
+
     ' Job 4: the list's header button exports it through FrmExport (captions, then the rows).
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
