@@ -312,6 +312,7 @@ Public Class FrmTanAltBaslik
             Cmd.Connection = Baglan
             If Msg.Sor(Msg.AskDelete, True) = Windows.Forms.DialogResult.OK Then
             Else
+                If Baglan.State = ConnectionState.Open Then Baglan.Close()
                 Exit Sub
             End If
 
@@ -445,6 +446,17 @@ Public Class FrmTanAltBaslik
             txtListSecenek.Items.Clear()
         Catch ex As Exception
             Msg.Hata(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Any edit of the editors marks the form as unsaved; loading, saving, deleting and New set it
+    ''' back to False after filling them.
+    ''' </summary>
+    Private Sub txtAltBaslikAdi_EditValueChanged(sender As Object, e As EventArgs) Handles txtAltBaslikAdi.EditValueChanged, txtSiraNo.EditValueChanged, txtAnaBaslik.EditValueChanged, txtSecenekTur.EditValueChanged, chkAktif.CheckedChanged, chkZorunlu.CheckedChanged
+        Try
+            Bekle = True
+        Catch ex As Exception
         End Try
     End Sub
 
