@@ -45,7 +45,7 @@ Public Class FrmFuarList
                 ' This runs after Load has set AllowSort to False, so sorting ends up enabled.
                 .OptionsCustomization.AllowSort = True
                 .OptionsView.ShowAutoFilterRow = True
-                Dim ResimBand As New DevExpress.XtraGrid.Views.BandedGrid.GridBand With {.Caption = "Fuar Bilgileri"}
+                Dim FuarBand As New DevExpress.XtraGrid.Views.BandedGrid.GridBand With {.Caption = "Fuar Bilgileri"}
                 Dim BaseColumns = New List(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn) From {
                     New DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn With {.FieldName = "ID", .Caption = "ID", .Visible = False},
             New DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn With {.FieldName = "FUARADI", .Caption = "Fuar Adı", .Visible = True, .Width = 150},
@@ -73,11 +73,11 @@ Public Class FrmFuarList
                 For Each Col In BaseColumns
                     .Columns.Add(Col)
                     If Col.Visible = True Then
-                        ResimBand.Columns.Add(Col)
+                        FuarBand.Columns.Add(Col)
                     End If
                 Next
 
-                .Bands.Add(ResimBand)
+                .Bands.Add(FuarBand)
 
                 Dim dtAnaBasliklar As New DataTable()
                 ' The join keeps only main headings that have at least one sub heading row; it
@@ -171,32 +171,32 @@ Public Class FrmFuarList
             Dim head As New DataTable()
             head.Load(listHead.ExecuteReader())
 
-            Dim HasDataSet As New DataTable
-            HasDataSet.Columns.Add("ID", GetType(Integer))
-            HasDataSet.Columns.Add("FUARADI", GetType(String))
-            HasDataSet.Columns.Add("GORUSMEYAPAN", GetType(String))
-            HasDataSet.Columns.Add("TARIH", GetType(Date))
-            HasDataSet.Columns.Add("FIRMAADI", GetType(String))
-            HasDataSet.Columns.Add("ONERIKOD", GetType(String))
-            HasDataSet.Columns.Add("DIL", GetType(String))
-            HasDataSet.Columns.Add("ULKE", GetType(String))
-            HasDataSet.Columns.Add("ADSOYAD", GetType(String))
-            HasDataSet.Columns.Add("UNVAN", GetType(String))
-            HasDataSet.Columns.Add("MAIL", GetType(String))
-            HasDataSet.Columns.Add("KATALOGMAILDURUM", GetType(String))
-            HasDataSet.Columns.Add("TELEFON", GetType(String))
-            HasDataSet.Columns.Add("ONCELIK", GetType(String))
-            HasDataSet.Columns.Add("WEB", GetType(String))
-            HasDataSet.Columns.Add("NOTLAR", GetType(String))
-            HasDataSet.Columns.Add("ZIYARETCITIPI", GetType(String))
-            HasDataSet.Columns.Add("AKTIVITETIPI", GetType(String))
-            HasDataSet.Columns.Add("POTKOD", GetType(String))
+            Dim dtListe As New DataTable
+            dtListe.Columns.Add("ID", GetType(Integer))
+            dtListe.Columns.Add("FUARADI", GetType(String))
+            dtListe.Columns.Add("GORUSMEYAPAN", GetType(String))
+            dtListe.Columns.Add("TARIH", GetType(Date))
+            dtListe.Columns.Add("FIRMAADI", GetType(String))
+            dtListe.Columns.Add("ONERIKOD", GetType(String))
+            dtListe.Columns.Add("DIL", GetType(String))
+            dtListe.Columns.Add("ULKE", GetType(String))
+            dtListe.Columns.Add("ADSOYAD", GetType(String))
+            dtListe.Columns.Add("UNVAN", GetType(String))
+            dtListe.Columns.Add("MAIL", GetType(String))
+            dtListe.Columns.Add("KATALOGMAILDURUM", GetType(String))
+            dtListe.Columns.Add("TELEFON", GetType(String))
+            dtListe.Columns.Add("ONCELIK", GetType(String))
+            dtListe.Columns.Add("WEB", GetType(String))
+            dtListe.Columns.Add("NOTLAR", GetType(String))
+            dtListe.Columns.Add("ZIYARETCITIPI", GetType(String))
+            dtListe.Columns.Add("AKTIVITETIPI", GetType(String))
+            dtListe.Columns.Add("POTKOD", GetType(String))
 
             ' Question columns exist only on the grid, so this must run after GridOlustur has
             ' built them; each becomes a string column in the flattened table.
             For Each Col As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn In Me.AdvBandedGridView1.Columns
-                If Not HasDataSet.Columns.Contains(Col.FieldName) Then
-                    HasDataSet.Columns.Add(Col.FieldName, GetType(String))
+                If Not dtListe.Columns.Contains(Col.FieldName) Then
+                    dtListe.Columns.Add(Col.FieldName, GetType(String))
                 End If
             Next
 
@@ -215,15 +215,15 @@ Public Class FrmFuarList
                     ' added after the loop.
                     If CurrentRow IsNot Nothing Then
                         For Each KeyValue In CurrentColumnValues
-                            If HasDataSet.Columns.Contains(KeyValue.Key) Then
+                            If dtListe.Columns.Contains(KeyValue.Key) Then
                                 CurrentRow(KeyValue.Key) = KeyValue.Value
                             End If
                         Next
-                        HasDataSet.Rows.Add(CurrentRow)
+                        dtListe.Rows.Add(CurrentRow)
                     End If
 
                     CurrentFisID = FisID
-                    CurrentRow = HasDataSet.NewRow()
+                    CurrentRow = dtListe.NewRow()
                     CurrentColumnValues.Clear()
 
                     CurrentRow("ID") = FisID
@@ -257,7 +257,7 @@ Public Class FrmFuarList
 
                     ' Answers whose heading has no grid column, such as inactive headings, are
                     ' dropped here.
-                    If HasDataSet.Columns.Contains(valueColName) AndAlso Not Convert.IsDBNull(Row("DEGER")) Then
+                    If dtListe.Columns.Contains(valueColName) AndAlso Not Convert.IsDBNull(Row("DEGER")) Then
                         ' Several answers to the same sub heading are joined, so "A" then "B"
                         ' shows as "A; B".
                         If CurrentColumnValues.ContainsKey(valueColName) Then
@@ -273,14 +273,14 @@ Public Class FrmFuarList
             ' stays Nothing and the table stays empty.
             If CurrentRow IsNot Nothing Then
                 For Each KeyValue In CurrentColumnValues
-                    If HasDataSet.Columns.Contains(KeyValue.Key) Then
+                    If dtListe.Columns.Contains(KeyValue.Key) Then
                         CurrentRow(KeyValue.Key) = KeyValue.Value
                     End If
                 Next
-                HasDataSet.Rows.Add(CurrentRow)
+                dtListe.Rows.Add(CurrentRow)
             End If
 
-            Me.GridControl1.DataSource = HasDataSet
+            Me.GridControl1.DataSource = dtListe
             ' With row auto height, multi-line notes and joined answers make rows of unequal
             ' height, so cells are aligned to the top.
             Me.AdvBandedGridView1.OptionsView.RowAutoHeight = True

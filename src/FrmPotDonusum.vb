@@ -38,7 +38,7 @@ Public Class FrmPotDonusum
         InitializeComponent()
         FuarFisId = _FuarFisId
     End Sub
-    Private Sub txtsatkod_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtPotKod.ButtonClick
+    Private Sub txtPotKod_ButtonClick(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtPotKod.ButtonClick
         Try
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
@@ -331,7 +331,7 @@ WHERE
             Dim Notlar As String = ""
             Dim Tarih As String = ""
             Dim GorusulenKod As String = ""
-            Dim Data As Integer = 0
+            Dim Modul As Integer = 0
             If Baglan.State = ConnectionState.Open Then Baglan.Close()
             Baglan.Open()
             Dim cmd As New SqlClient.SqlCommand
@@ -357,8 +357,8 @@ WHERE
                 Dr.Close()
             End If
             PotKod = GridViewBenzer.GetFocusedRowCellValue("CARKOD")
-            Data = GridViewBenzer.GetFocusedRowCellValue("DURUM")
-            If Msg.Sor("Fuar Kaydı İle " & PotKod & " Kodlu " & If(Data = 2, "Cari", "Potansiyel") & " Kartı Birleştirmek İstediğinize Emin Misiniz ?", False) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+            Modul = GridViewBenzer.GetFocusedRowCellValue("DURUM")
+            If Msg.Sor("Fuar Kaydı İle " & PotKod & " Kodlu " & If(Modul = 2, "Cari", "Potansiyel") & " Kartı Birleştirmek İstediğinize Emin Misiniz ?", False) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
             ' The transaction starts only after the user confirms, so no locks are held while the
             ' question is open. The command must carry the transaction or SqlClient refuses to run
@@ -372,8 +372,8 @@ WHERE
                 cmd.Parameters.AddWithValue("@GORUSENKOD", GorusulenKod)
                 cmd.Parameters.AddWithValue("@NOTLAR", Notlar)
                 cmd.Parameters.AddWithValue("@TARIH", Tarih)
-                cmd.Parameters.AddWithValue("@NOT", KulAdi & " Tarafından " & If(Data = 43, "Potansiyel", "Cari") & " Kart Bağlantısı Yapıldı.")
-                cmd.Parameters.AddWithValue("@OKMESAJ", KulAdi & " Tarafından " & FuarFisId & " Numaralı Fuar Fişinin " & If(Data = 43, "Potansiyel", "Cari") & " Kart Bağlantısı Yapıldı.")
+                cmd.Parameters.AddWithValue("@NOT", KulAdi & " Tarafından " & If(Modul = 43, "Potansiyel", "Cari") & " Kart Bağlantısı Yapıldı.")
+                cmd.Parameters.AddWithValue("@OKMESAJ", KulAdi & " Tarafından " & FuarFisId & " Numaralı Fuar Fişinin " & If(Modul = 43, "Potansiyel", "Cari") & " Kart Bağlantısı Yapıldı.")
 
                 cmd.CommandText = "UPDATE " & SirketName & "..TFUARFIS SET POTKOD=@POTKOD WHERE ID='" & FuarFisId & "'"
                 cmd.ExecuteNonQuery()
@@ -381,24 +381,24 @@ WHERE
                 ' The next sequence number counts per card code and module inside the transaction.
                 ' With entries 1 to 4 the link note gets 5, and the recount below gives the fair
                 ' note 6.
-                cmd.CommandText = "SELECT ISNULL(MAX(TEKAKTSIRANO),0)+1 FROM  " & SirketName & "..TEKAKT WHERE TEKAKTKOD=@POTKOD AND TEKAKTMODUL=" & Data & ""
+                cmd.CommandText = "SELECT ISNULL(MAX(TEKAKTSIRANO),0)+1 FROM  " & SirketName & "..TEKAKT WHERE TEKAKTKOD=@POTKOD AND TEKAKTMODUL=" & Modul & ""
                 Dim Sira As Integer = cmd.ExecuteScalar
 
                 cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKT(TEKAKTREFNO,TEKAKTKOD,TEKAKTTAR,TEKAKTSIRANO,TEKAKTDURUMU,TEKAKTNOT,TEKAKTHATIRLAT,TEKAKTHATTAR,TEKAKTHATNOT,TEKAKTEKLEYEN,TEKAKTGUNCELLEYEN,TEKAKTEKLEMETAR,TEKAKTGUNCELLEMETAR,TEKAKTMODUL,TEKAKTTAMAM,TEKAKTOKMESAJ)
                     VALUES(0,@POTKOD,'" & Now.ToString("yyyyMMdd") & "'," & Sira & ",'Not',@NOT,0,'','',@KULKOD,@KULKOD,
-                    '" & Now.ToString("yyyyMMdd HH:mm:ss") & "','" & Now.ToString("yyyyMMdd HH:mm:ss") & "','" & Data & "',1,@OKMESAJ)"
+                    '" & Now.ToString("yyyyMMdd HH:mm:ss") & "','" & Now.ToString("yyyyMMdd HH:mm:ss") & "','" & Modul & "',1,@OKMESAJ)"
                 cmd.ExecuteNonQuery()
                 cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKTILG(TEKAKTILGSATKOD,TEKAKTILGREFNO,TEKAKTILGKOD,TEKAKTILGTAMAM,TEKAKTILGSIRANO,TEKAKTILGFIRMA,TEKAKTILGMODUL) VALUES(@KULKOD,0,@POTKOD,1," & Sira & ",0,'" & Moduller.SatinAlma + Moduller.Cari & "')"
                 cmd.ExecuteNonQuery()
 
-                cmd.CommandText = "SELECT ISNULL(MAX(TEKAKTSIRANO),0)+1 FROM  " & SirketName & "..TEKAKT WHERE TEKAKTKOD=@POTKOD AND TEKAKTMODUL=" & Data & ""
+                cmd.CommandText = "SELECT ISNULL(MAX(TEKAKTSIRANO),0)+1 FROM  " & SirketName & "..TEKAKT WHERE TEKAKTKOD=@POTKOD AND TEKAKTMODUL=" & Modul & ""
                 Sira = cmd.ExecuteScalar
 
                 ' The fair entry is dated with the visit time and authored by the meeting person's
                 ' code, not the current user.
                 cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKT(TEKAKTREFNO,TEKAKTKOD,TEKAKTTAR,TEKAKTSIRANO,TEKAKTDURUMU,TEKAKTNOT,TEKAKTHATIRLAT,TEKAKTHATTAR,TEKAKTHATNOT,TEKAKTEKLEYEN,TEKAKTGUNCELLEYEN,TEKAKTEKLEMETAR,TEKAKTGUNCELLEMETAR,TEKAKTMODUL,TEKAKTTAMAM,TEKAKTOKMESAJ)
                     VALUES(0,@POTKOD,@TARIH," & Sira & ",'Fuar',@NOTLAR,0,'','',@GORUSENKOD,@GORUSENKOD,
-                    @TARIH,@TARIH,'" & Data & "',1,@NOTLAR)"
+                    @TARIH,@TARIH,'" & Modul & "',1,@NOTLAR)"
                 cmd.ExecuteNonQuery()
                 cmd.CommandText = "INSERT INTO " & SirketName & "..TEKAKTILG(TEKAKTILGSATKOD,TEKAKTILGREFNO,TEKAKTILGKOD,TEKAKTILGTAMAM,TEKAKTILGSIRANO,TEKAKTILGFIRMA,TEKAKTILGMODUL) VALUES(@GORUSENKOD,0,@POTKOD,1," & Sira & ",0,'" & Moduller.SatinAlma + Moduller.Cari & "')"
                 cmd.ExecuteNonQuery()

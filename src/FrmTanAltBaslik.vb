@@ -24,7 +24,7 @@ Public Class FrmTanAltBaslik
         txtSecenekTur.Properties.ValueMember = "ID"
         txtSecenekTur.Properties.DisplayMember = "NAME"
     End Sub
-    Private Sub ListBoxControl1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtListSecenek.SelectedIndexChanged
+    Private Sub txtListSecenek_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txtListSecenek.SelectedIndexChanged
         Try
             ItemAdd()
         Catch ex As Exception
@@ -77,7 +77,7 @@ Public Class FrmTanAltBaslik
     ''' Load errors are swallowed, so a failed query leaves the grid or the heading lookup empty
     ''' without a message.
     ''' </summary>
-    Private Sub FrmTanKaliteInc_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmTanAltBaslik_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
             Dim G As New ObredexCommon.Obredex.Views.Grid(GridViewAltBaslik)
             G.ListeAyar(50, False)
@@ -122,7 +122,7 @@ Public Class FrmTanAltBaslik
         End Try
     End Sub
 
-    Private Sub BarButtonItem7_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnKapat.ItemClick
+    Private Sub BtnKapat_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BtnKapat.ItemClick
         Try
             Me.Close()
         Catch ex As Exception
@@ -130,7 +130,7 @@ Public Class FrmTanAltBaslik
         End Try
     End Sub
 
-    Private Sub txtSecenek_ButtonClick_1(sender As Object, e As ButtonPressedEventArgs) Handles txtSecenek.ButtonClick
+    Private Sub txtSecenek_ButtonClick(sender As Object, e As ButtonPressedEventArgs) Handles txtSecenek.ButtonClick
         Try
             ' Blank or whitespace-only entries are ignored. Duplicates are accepted.
             If txtSecenek.Text.Trim <> "" Then

@@ -26,7 +26,7 @@ Public Class FrmTanAnaBaslik
         GridViewAnaBaslik.ClearColumnsFilter()
     End Sub
 
-    Private Sub FrmKategoriTan_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FrmTanAnaBaslik_Load(sender As Object, e As EventArgs) Handles Me.Load
         Try
 
         Catch ex As Exception
@@ -260,7 +260,7 @@ Public Class FrmTanAnaBaslik
 
     End Sub
 
-    Private Sub FrmKategoriTan_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FrmTanAnaBaslik_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' With unsaved edits, OK closes the form without saving and any other answer cancels
             ' the close.
@@ -282,7 +282,7 @@ Public Class FrmTanAnaBaslik
     ''' One handler serves the name, order number and active editors, so any edit marks the form as
     ''' unsaved.
     ''' </summary>
-    Private Sub txtaciklama_TextChanged(sender As Object, e As EventArgs) Handles txtBaslikAdi.TextChanged, txtSiraNo.TextChanged, chkAktif.CheckedChanged
+    Private Sub txtBaslikAdi_TextChanged(sender As Object, e As EventArgs) Handles txtBaslikAdi.TextChanged, txtSiraNo.TextChanged, chkAktif.CheckedChanged
         Try
             Bekle = True
         Catch ex As Exception
