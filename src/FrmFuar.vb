@@ -28,7 +28,6 @@ Public Class FrmFuar
         Dim comComboKaty As SqlClient.SqlCommand
         Dim dr, drComboAlt As SqlClient.SqlDataReader
         Dim drComboIcerik As SqlClient.SqlDataReader
-        Dim str As String
         Dim tempAna As ModelFuar.TFUARTANANABASLIK
         Dim tempAlt As ModelFuar.TFUARTANALTBASLIK
         Dim TfuarAna As ModelFuar.TFUARTANANABASLIK
@@ -42,8 +41,7 @@ Public Class FrmFuar
             Baglan.Open()
             comComboKaty = New SqlClient.SqlCommand
             comComboKaty.Connection = Baglan
-            str = "SELECT * FROM TFUARTANANABASLIK WHERE AKTIF = 1 ORDER BY SIRANO"
-            comComboKaty.CommandText = str
+            comComboKaty.CommandText = "SELECT * FROM TFUARTANANABASLIK WHERE AKTIF = 1 ORDER BY SIRANO"
             dr = comComboKaty.ExecuteReader()
             Do While dr.Read
                 tempAna = New ModelFuar.TFUARTANANABASLIK
@@ -60,8 +58,7 @@ Public Class FrmFuar
             For Each TfuarAna In data
                 comComboAlt = New SqlClient.SqlCommand
                 comComboAlt.Connection = Baglan
-                str = "SELECT * FROM TFUARTANALTBASLIK WHERE ANABASLIKID = @anaBaslikId AND AKTIF = 1 ORDER BY SIRANO"
-                comComboAlt.CommandText = str
+                comComboAlt.CommandText = "SELECT * FROM TFUARTANALTBASLIK WHERE ANABASLIKID = @anaBaslikId AND AKTIF = 1 ORDER BY SIRANO"
                 comComboAlt.Parameters.AddWithValue("@anaBaslikId", TfuarAna.ID)
                 drComboAlt = comComboAlt.ExecuteReader()
                 Do While drComboAlt.Read
@@ -88,8 +85,7 @@ Public Class FrmFuar
                     Else
                         Dim comComboIcerik As New SqlClient.SqlCommand
                         comComboIcerik.Connection = Baglan
-                        str = "SELECT * FROM TFUARTANICERIK WHERE ALTBASLIKID = @altBaslikId ORDER BY SIRANO"
-                        comComboIcerik.CommandText = str
+                        comComboIcerik.CommandText = "SELECT * FROM TFUARTANICERIK WHERE ALTBASLIKID = @altBaslikId ORDER BY SIRANO"
                         comComboIcerik.Parameters.AddWithValue("@altBaslikId", TfuarAlt.ID)
 
                         drComboIcerik = comComboIcerik.ExecuteReader()
@@ -333,8 +329,7 @@ Public Class FrmFuar
                 Next
             Next
 
-            Dim result As New List(Of ManageFuar.ResultFuar)
-            result = manager.FuarKayitOlustur(guncelle)
+            Dim result As List(Of ManageFuar.ResultFuar) = manager.FuarKayitOlustur(guncelle)
 
             If result.Count > 0 Then
                 txtId.Text = result(0).RefNo

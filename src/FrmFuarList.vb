@@ -121,7 +121,6 @@ Public Class FrmFuarList
                           .Caption = altBaslikAdi,
                           .Width = 200
                       }
-                        Dim ValueColumn As DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn
                         Dim valueCol As New DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn With
                                                     {
                                                         .FieldName = String.Format("DEGER_{0}_{1}", anaBID, altBID),
@@ -129,9 +128,8 @@ Public Class FrmFuarList
                                                         .Visible = True,
                                                         .Width = 200
                                                     }
-                        ValueColumn = valueCol
-                        .Columns.Add(ValueColumn)
-                        altBand.Columns.Add(ValueColumn)
+                        .Columns.Add(valueCol)
+                        altBand.Columns.Add(valueCol)
                         anaBand.Children.Add(altBand)
                     Next
                     .Bands.Add(anaBand)
@@ -360,7 +358,7 @@ Public Class FrmFuarList
             ' The row's ID and POTKOD are read as text. An empty POTKOD means the meeting has not
             ' yet been turned into a prospective customer.
             Dim FuarID As Integer = CType(Me.AdvBandedGridView1.GetFocusedRowCellValue("ID").ToString().Trim(), Integer)
-            Dim Kodu As String = CType(Me.AdvBandedGridView1.GetFocusedRowCellValue("POTKOD").ToString().Trim(), String)
+            Dim Kodu As String = Me.AdvBandedGridView1.GetFocusedRowCellValue("POTKOD").ToString().Trim()
             If Kodu <> "" Then
                 Msg.Mesaj("Bu Kayıt İçin Daha Önce " & Kodu & " Kodu İle Potansiyel Müşteri Oluşturulmuş ...", True)
             Else

@@ -368,8 +368,8 @@ Public Class FrmTanAltBaslik
                 ' list. The stored options are therefore loaded only after this.
                 txtSecenekTur.EditValue = CInt(dr("SECENEKTIPI"))
                 SIRANO = CInt(dr("SIRANO"))
-                chkZorunlu.Checked = If(CInt(dr("ZORUNLU")) = 1, True, False)
-                chkAktif.Checked = If(CInt(dr("AKTIF")) = 1, True, False)
+                chkZorunlu.Checked = CInt(dr("ZORUNLU")) = 1
+                chkAktif.Checked = CInt(dr("AKTIF")) = 1
                 dr.Close()
             Else
                 dr.Close()

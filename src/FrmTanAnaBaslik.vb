@@ -195,7 +195,7 @@ Public Class FrmTanAnaBaslik
                 txtId.Text = dr("ID")
                 txtBaslikAdi.Text = dr("BASLIKADI")
                 txtSiraNo.Text = dr("SIRANO")
-                chkAktif.Checked = If(Not IsDBNull(dr("AKTIF")) AndAlso CInt(dr("AKTIF")) = 1, 1, 0)
+                chkAktif.Checked = Not IsDBNull(dr("AKTIF")) AndAlso CInt(dr("AKTIF")) = 1
                 oku.Close()
             Else
                 oku.Close()

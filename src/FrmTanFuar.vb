@@ -107,7 +107,6 @@ Public Class FrmTanFuar
             cmd.Connection = Baglan
             cmd.CommandText = "SELECT * FROM " + SirketName + "..TFUARTAN WHERE ID='" & Id & "'"
             Dim oku As SqlDataReader = cmd.ExecuteReader
-            Dim Cari_Kodu As String = ""
 
             ' If no row matches the ID, the editors are left as they were.
             If oku.Read = True Then
@@ -126,7 +125,7 @@ Public Class FrmTanFuar
                 txtAdres.Text = CStr(oku("ADRES"))
                 txtWebSitesi.Text = CStr(oku("WEBSITE"))
                 ' Only a stored 1 ticks the box; any other number leaves it unticked.
-                chkVarsayilan.Checked = CBool(If(CInt(oku("VARSAYILAN")) = 1, CObj(True), CObj(0)))
+                chkVarsayilan.Checked = CInt(oku("VARSAYILAN")) = 1
 
                 oku.Close()
             Else
@@ -275,7 +274,7 @@ Public Class FrmTanFuar
             End If
             ' Negative handles are not data rows, so only real rows are loaded.
             If GridViewFuar.FocusedRowHandle >= 0 Then
-                Eski(CInt((GridViewFuar.GetFocusedRowCellValue("ID")).ToString.Trim))
+                Eski(CInt(GridViewFuar.GetFocusedRowCellValue("ID").ToString.Trim))
             End If
         Catch ex As Exception
         End Try
