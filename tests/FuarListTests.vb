@@ -17,7 +17,7 @@ Public Class FuarListTests
         Return dgv.Rows(Satir(list.AdvBandedGridView1, "ID", id)).Cells(j + 1).Style.BackColor
     End Function
 
-    ' Job 12: one row per meeting (two on one date too), a band per active main heading with a column per active sub heading, answers joined.
+    ' One row per meeting (two on one date too), a band per active main heading with a column per active sub heading, answers joined.
     <Fact>
     Public Sub Liste_BasliklarVeBirlesikCevaplar()
         Dim anaAd = Yeni("Ana"), altAd = Yeni("Alt")
@@ -37,7 +37,7 @@ Public Class FuarListTests
         End Using
     End Sub
 
-    ' Job 12: the latest catalogue mail status shows as text with its colour; an unknown one as stored, uncoloured.
+    ' The latest catalogue mail status shows as text with its colour; an unknown one as stored, uncoloured.
     <Fact>
     Public Sub Liste_MailDurumuMetinVeRenk()
         Dim ids = Enumerable.Range(0, 4).Select(Function(i) Fis(Yeni("Firma"))).ToArray()
@@ -50,7 +50,7 @@ Public Class FuarListTests
         End Using
     End Sub
 
-    ' Job 13: Refresh reloads; moving to a row lists the files of that meeting's document folder.
+    ' Refresh reloads; moving to a row lists the files of that meeting's document folder.
     <Fact>
     Public Sub Yenile_VeBelgeKlasoru()
         Dim a = Fis(Yeni("Firma")), b = Fis(Yeni("Firma"))
@@ -72,7 +72,7 @@ Public Class FuarListTests
         End Try
     End Sub
 
-    ' Job 14: ticked rows go to the mail form, which sends and records a status per meeting; the list reloads when it closes.
+    ' Ticked rows go to the mail form, which sends and records a status per meeting; the list reloads when it closes.
     <Fact>
     Public Sub TopluMail_GonderirDurumYazarListeyiYeniler()
         Dim adres = Guid.NewGuid().ToString("N") & "@example.com", konu = Yeni("Katalog")
@@ -99,7 +99,7 @@ Public Class FuarListTests
         End Using
     End Sub
 
-    ' Job 15: the header button exports the list.
+    ' The header button exports the list.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
         Dim firma = Yeni("Firma")
@@ -109,7 +109,7 @@ Public Class FuarListTests
         End Using
     End Sub
 
-    ' Job 16: a converted meeting is refused with a message; otherwise the dialog opens and the list reloads after OK.
+    ' A converted meeting is refused with a message; otherwise the dialog opens and the list reloads after OK.
     <Fact>
     Public Sub Potansiyel_DonusmusReddedilirDigeriListeyiYeniler()
         Dim eskiKod = Yeni("POT"), yeniKod = "POT" & Guid.NewGuid().ToString("N").Substring(0, 12)

@@ -40,7 +40,7 @@ Public Class FuarTests
         End Using
     End Function
 
-    ' Job 9: New shows the default fair, the user and now, and builds the survey from the active headings.
+    ' New shows the default fair, the user and now, and builds the survey from the active headings.
     <Fact>
     Public Sub Yeni_VarsayilanFuarKullaniciVeAnket()
         Dim fuar = Yeni("Fuar")
@@ -59,7 +59,7 @@ Public Class FuarTests
         End Using
     End Sub
 
-    ' Job 10: Save asks, writes the meeting with its answers, suggestion code and language, and shows the new ID.
+    ' Save asks, writes the meeting with its answers, suggestion code and language, and shows the new ID.
     <Fact>
     Public Sub Kaydet_GorusmeVeCevaplariYazar()
         Dim firma = Yeni("Firma"), b = Anket()
@@ -110,7 +110,7 @@ Public Class FuarTests
         End Using
     End Sub
 
-    ' Job 11: a meeting opened from the list shows its fixed fields, radio groups and survey answers.
+    ' A meeting opened from the list shows its fixed fields, radio groups and survey answers.
     <Fact>
     Public Sub Eski_ListedenAcilanGorusmeyiGosterir()
         Dim firma = Yeni("Firma"), b = Anket()

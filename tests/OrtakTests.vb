@@ -1,7 +1,7 @@
 Public Class OrtakTests
     Inherits EkranTesti
 
-    ' Job 21: each definition screen's grid layout (column width, visibility) is saved for the user when
+    ' Each definition screen's grid layout (column width, visibility) is saved for the user when
     ' the form closes and restored when it opens again.
     <Fact>
     Public Sub Yerlesim_KapanistaSaklanirAcilistaGeriGelir()
@@ -24,7 +24,7 @@ Public Class OrtakTests
         Next
     End Sub
 
-    ' Job 21: errors reach the user as a message; a question answered Cancel stops the action.
+    ' Errors reach the user as a message; a question answered Cancel stops the action.
     <Fact>
     Public Sub Mesajlar_HataBildirilirIptalIslemiDurdurur()
         Dim ad = Yeni("Fuar"), ana = Yeni("Ana"), msg As New ObredexCommon.Obredex.Editors.Messages()

@@ -60,7 +60,7 @@ Public Class PotDonusumTests
         Return sonuc
     End Function
 
-    ' Job 17: cards whose normalized title holds a word of the firm name are listed (Turkish letters folded on both sides).
+    ' Cards whose normalized title holds a word of the firm name are listed (Turkish letters folded on both sides).
     <Fact>
     Public Sub Benzerler_TurkceHarfleriNormallestirir()
         Dim iz = YeniKod(), car = "C" & YeniKod(), sat = "S" & YeniKod(), baska = "B" & YeniKod()
@@ -89,7 +89,7 @@ Public Class PotDonusumTests
         End Try
     End Sub
 
-    ' Job 18: the code box's button fetches the last prospect code logged in SIRKETLOG.
+    ' The code box's button fetches the last prospect code logged in SIRKETLOG.
     <Fact>
     Public Sub KodDugmesi_SonPotansiyelKodunuGetirir()
         Dim k = YeniKod()
@@ -104,7 +104,7 @@ Public Class PotDonusumTests
         Assert.Equal("POT" & k & "A", kod)
     End Sub
 
-    ' Job 19: Save creates the prospect card with its address and log, sets the meeting's code, writes the notes, returns OK.
+    ' Save creates the prospect card with its address and log, sets the meeting's code, writes the notes, returns OK.
     <Fact>
     Public Sub Kaydet_PotansiyelKartOlusturur()
         Dim firma = Yeni("Firma"), kod = "POT" & YeniKod()
@@ -145,7 +145,7 @@ Public Class PotDonusumTests
         Assert.Equal(1, CInt(Deger("SELECT COUNT(*) FROM FUARDB..SATKART WHERE SATKOD=@p0", kod)))
     End Sub
 
-    ' Job 20: linking a listed card gives the meeting its code and the card two notes with the next sequence numbers.
+    ' Linking a listed card gives the meeting its code and the card two notes with the next sequence numbers.
     <Fact>
     Public Sub Bagla_SonrakiSiraNumaralariylaNotYazar()
         Dim iz = YeniKod(), kart = "C" & YeniKod()

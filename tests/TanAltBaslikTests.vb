@@ -33,7 +33,7 @@ Public Class TanAltBaslikTests
         Return String.Join(",", Satirlar("SELECT ICERIKADI FROM FUARDB..TFUARTANICERIK WHERE ALTBASLIKID=@p0 ORDER BY SIRANO", id).Rows.Cast(Of DataRow).Select(Function(r) r(0)))
     End Function
 
-    ' Job 6: the list shows the parent's name; the parent lookup offers active main headings, the type
+    ' The list shows the parent's name; the parent lookup offers active main headings, the type
     ' lookup the three types; choosing a parent proposes its next order number.
     <Fact>
     Public Sub Liste_AnaBaslikAdiSecimlerVeSiraNo()
@@ -53,7 +53,7 @@ Public Class TanAltBaslikTests
         End Using
     End Sub
 
-    ' Job 7: the option box's button adds the typed option (blank ignored); a double-click on the list removes one.
+    ' The option box's button adds the typed option (blank ignored); a double-click on the list removes one.
     <Fact>
     Public Sub Secenekler_ButonEklerCiftTiklamaKaldirir()
         Using frm = Ac(New TorvaRex.FrmTanAltBaslik)
@@ -68,7 +68,7 @@ Public Class TanAltBaslikTests
         End Using
     End Sub
 
-    ' Job 8: Save inserts the sub heading with its options; double-click loads it with them; New clears
+    ' Save inserts the sub heading with its options; double-click loads it with them; New clears
     ' the editors; Delete removes the sub heading and its options.
     <Fact>
     Public Sub KaydetYukleYeniSil()
@@ -154,7 +154,7 @@ Public Class TanAltBaslikTests
         End Using
     End Sub
 
-    ' Job 8: the list's header button exports it through FrmExport.
+    ' The list's header button exports it through FrmExport.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
         Dim ana = Yeni("Ana"), alt = Yeni("Alt"), csv As String()

@@ -5,7 +5,7 @@ Public Class TanAnaBaslikTests
         Return Deger("SELECT ISNULL(MAX(SIRANO),0)+1 FROM FUARDB..TFUARTANANABASLIK").ToString
     End Function
 
-    ' Job 5: New proposes the next order number; Save inserts and lists; double-click loads; Save updates; Delete removes.
+    ' New proposes the next order number; Save inserts and lists; double-click loads; Save updates; Delete removes.
     <Fact>
     Public Sub YeniKaydetYukleGuncelleSil()
         Dim ad = Yeni("Ana")
@@ -77,7 +77,7 @@ Public Class TanAnaBaslikTests
         End Using
     End Sub
 
-    ' Job 5: the list's header button exports it through FrmExport.
+    ' The list's header button exports it through FrmExport.
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
         Dim ad = Yeni("Ana"), csv As String()

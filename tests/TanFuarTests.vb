@@ -6,7 +6,7 @@ Public Class TanFuarTests
                  "VALUES ('20261201','20261203',@p0,'Org','Konu','Türkiye','İzmir','A1','Hol 2','Adres','web',@p1)", ad, varsayilan)
     End Sub
 
-    ' Job 1: every fair is listed, the default one with its tick set.
+    ' Every fair is listed, the default one with its tick set.
     <Fact>
     Public Sub Liste_FuarlariVarsayilanIsaretiyleGosterir()
         Dim a = Yeni("Fuar"), b = Yeni("Fuar")
@@ -20,7 +20,7 @@ Public Class TanFuarTests
         Calistir("DELETE FROM FUARDB..TFUARTAN WHERE ADI IN (@p0,@p1)", a, b)
     End Sub
 
-    ' Job 2: a new fair is inserted, its ID shown, and it lands in the list.
+    ' A new fair is inserted, its ID shown, and it lands in the list.
     <Fact>
     Public Sub Kaydet_YeniFuariEklerVeListeler()
         Dim ad = Yeni("Fuar")
@@ -83,7 +83,7 @@ Public Class TanFuarTests
         End Using
     End Sub
 
-    ' Job 3: double-click loads a fair, New clears the editors, Delete removes it and is refused with no ID.
+    ' Double-click loads a fair, New clears the editors, Delete removes it and is refused with no ID.
     <Fact>
     Public Sub CiftTiklaYukler_YeniTemizler_SilKaldirir()
         Dim ad = Yeni("Fuar")
@@ -125,7 +125,7 @@ Public Class TanFuarTests
         End Using
     End Sub
 
-    ' Job 4: the list's header button exports it through FrmExport (captions, then the rows).
+    ' The list's header button exports it through FrmExport (captions, then the rows).
     <Fact>
     Public Sub DisaVer_ListeyiYazar()
         Dim ad = Yeni("Fuar"), csv As String()
